@@ -1,0 +1,59 @@
+Partial Friend Class f77QLPlanejado
+	Inherits VBLibrary.VB6Form
+#Region "Windows Form Designer generated code "
+	Public WithEvents Frame6 As VBLibrary.VB6Frame
+	Public WithEvents opRel_000 As VBLibrary.VB6OptionButton
+	Public WithEvents opRel_001 As VBLibrary.VB6OptionButton
+	Public WithEvents frParametros As VBLibrary.VB6Frame
+	Public WithEvents Frame3 As VBLibrary.VB6Frame
+	Public WithEvents Label10 As VBLibrary.VB6Label
+	Public WithEvents cmdFecha As VBLibrary.VB6CommandButton
+	Public WithEvents Frame1 As VBLibrary.VB6Frame
+	Public WithEvents frEncargos As VBLibrary.VB6Frame
+	Public WithEvents cmdCompEncargos As VBLibrary.VB6CommandButton
+	Public WithEvents opTpEncargo_001 As VBLibrary.VB6OptionButton
+	Public WithEvents opTpEncargo_000 As VBLibrary.VB6OptionButton
+	Public WithEvents txPercEncargos As VBLibrary.VB6TextBox
+	Public WithEvents Label13 As VBLibrary.VB6Label
+	Public WithEvents frOrcam As VBLibrary.VB6Frame
+	Public WithEvents txNroMesesAvante As VBLibrary.VB6TextBox
+	Public WithEvents cmdRecalcOrcamento As VBLibrary.VB6CommandButton
+	Public WithEvents Label20 As VBLibrary.VB6Label
+	Public WithEvents Label18 As VBLibrary.VB6Label
+	Public WithEvents optOrcam_000 As VBLibrary.VB6OptionButton
+	Public WithEvents optOrcam_001 As VBLibrary.VB6OptionButton
+	Public WithEvents frValor As VBLibrary.VB6Frame
+	Public WithEvents optValor_000 As VBLibrary.VB6OptionButton
+	Public WithEvents optValor_001 As VBLibrary.VB6OptionButton
+	Public WithEvents txQHAjuste As VBLibrary.VB6TextBox
+	Public WithEvents lblCompet As VBLibrary.VB6Label
+	Public WithEvents Label12 As VBLibrary.VB6Label
+	Public WithEvents Frame2 As VBLibrary.VB6Frame
+	Public WithEvents frQtdeQuadroVagas As VBLibrary.VB6Frame
+	Public WithEvents chkQtdeQuadroVagas As VBLibrary.VB6CheckBox
+	Public WithEvents chkGeraAvante As VBLibrary.VB6CheckBox
+	Public WithEvents txMeses As VBLibrary.VB6TextBox
+	Public WithEvents optGeracao_000 As VBLibrary.VB6OptionButton
+	Public WithEvents optGeracao_001 As VBLibrary.VB6OptionButton
+	Public WithEvents cmdGeraQL As VBLibrary.VB6CommandButton
+	Public WithEvents optGeracao_002 As VBLibrary.VB6OptionButton
+	Public WithEvents txeCompetGeracao As VBLibrary.VB6MaskEdBox
+	Public WithEvents Label19 As VBLibrary.VB6Label
+	Public WithEvents CRLOT1 As CRSelLot80.CRLOT
+	Public WithEvents CRFILIAL1 As CRSelFilial80.CRFILIAL
+	Public WithEvents PL1 As CRPLst80.PL
+	Public WithEvents CRTPES1 As CRTPes80.CRTPES
+	Public WithEvents chkPorTpPessoa As VBLibrary.VB6CheckBox
+	Public WithEvents chkPorLotacao As VBLibrary.VB6CheckBox
+	Public WithEvents chkPorFilial As VBLibrary.VB6CheckBox
+	Public WithEvents chkConsolidado As VBLibrary.VB6CheckBox
+	Public WithEvents cmdBusca As VBLibrary.VB6CommandButton
+	Public WithEvents List1 As VBLibrary.VB6ListBox
+	Public WithEvents CRTBAR1 As CRToolBar80.CRTBAR
+	Public WithEvents Picture1 As VBLibrary.VB6PictureBox
+	Public WithEvents Label2 As VBLibrary.VB6Label
+	Public WithEvents Label1 As VBLibrary.VB6Label
+	Public WithEvents txeCompet As VBLibrary.VB6MaskEdBox
+	Public WithEvents cmdParametros As VBLibrary.VB6CommandButton
+#End Region
+End Class
