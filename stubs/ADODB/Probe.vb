@@ -1,0 +1,4 @@
+Namespace ADODB
+Public Class Probe
+End Class
+End Namespace
