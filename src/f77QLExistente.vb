@@ -47,7 +47,7 @@ Partial Friend Class f77QLExistente
         Me.ObjectIsInitializing = True
         InitializeComponent()
         optEncargos = New VBLibrary.VB6ControlArray(Of VBLibrary.VB6OptionButton)(New VBLibrary.VB6OptionButton() {optEncargos_002, optEncargos_001, optEncargos_000})
-        cmdPList = New VBLibrary.VB6ControlArray(Of VBLibrary.VB6CommandButton)(New VBLibrary.VB6CommandButton() {cmdPList_001, cmdPList_000})
+        cmdPList = New VBLibrary.VB6ControlArray(Of VBLibrary.VB6CommandButton)(New VBLibrary.VB6CommandButton() {cmdPList_001, cmdPList_000, cmdPList_003})
         optCalculo = New VBLibrary.VB6ControlArray(Of VBLibrary.VB6OptionButton)(New VBLibrary.VB6OptionButton() {optCalculo_001, optCalculo_000})
         optRelatorio = New VBLibrary.VB6ControlArray(Of VBLibrary.VB6OptionButton)(New VBLibrary.VB6OptionButton() {optRelatorio_003, optRelatorio_002})
         Me.ObjectIsInitializing = False
@@ -368,6 +368,51 @@ Trata_Erro:
             End If
         End If
         fCriticaParametros = True
+    End Function
+    ''' <summary>
+    ''' Generates the realized table of the competence with the parameters of frParametros.
+    ''' Returns True when the generation ended without error.
+    ''' </summary>
+    Private Function fGeraQuadro() As Boolean
+        If Not fCriticaParametros() Then Exit Function
+        Me.MousePointer = VBRUN.MousePointerConstants.vbHourglass
+        With oQLP
+            .CodEmpresa = HSIS.CodEmpresa
+            .Competencia = CInt(CRLib80.CRBiblioteca.GetTextBoxValue(txeCompet))
+            .PARRemunBaseSalario = optCalculo(0).Value
+            .PARCodGrupoRem = Val(txGrupoRemun.Text)
+            .PARCodSubGrupoRem = Val(txSubGrupoRemun.Text)
+            .PAREncBasePadrao = Not optEncargos(1).Value
+            If optEncargos(1).Value And chkDetCompEnc.Value = VBRUN.CheckBoxConstants.vbChecked Then
+                .PARInformado = crEnumQLEncInf.crEncInfPercLotacao
+                .PARCodGrupoEnc = Val(txGrupoEncargosDet.Text)
+                .PARCodSubGrupoEnc = 0
+            Else
+                .PARInformado = If(optEncargos(2).Value, crEnumQLEncInf.crEncInfPercLotacao, 1)
+                .PARCodGrupoEnc = Val(txGrupoEncargos.Text)
+                .PARCodSubGrupoEnc = Val(txSubGrupoEncargos.Text)
+            End If
+            .PAREncAgregados = CDbl(txEncAgregados.Text)
+            .PAREncAgregadosTipo = If(chkPercent.Value = VBRUN.CheckBoxConstants.vbChecked, crEnumQLTpVlrEncAgreg.crEncAgregPercentual, crEnumQLTpVlrEncAgreg.crPenAgregValor)
+            .PARPercEncargos = nEncargos
+            .PARQHAjuste = nQHAjuste
+            .PARValorMedio = CShort(If(fValorMedio, 1, 0))
+        End With
+        With CR77Lib.oProgresso
+            .CR_iAtivaGlobal = False
+            .CR_iPermiteInterromper = True
+            .CR_iTituloJanela = "Geração do QL Realizado"
+            .CR_iTituloProcesso = "Gerando..."
+            Call .CR_SetProgresso("", 0)
+        End With
+        If chkTratTransf.Value = VBRUN.CheckBoxConstants.vbChecked Then
+            oQLP.QLE_GeraQuadroRealTransf()
+        Else
+            oQLP.QLE_GeraQuadroReal()
+        End If
+        CR77Lib.oProgresso.CR_Termina()
+        Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
+        fGeraQuadro = (oQLP.Retorno = 0)
     End Function
     Private Sub Form_Load() Handles MyBase.Load
 
@@ -1012,7 +1057,7 @@ ProximoNivel:
             End With
         End If
     End Sub
-    Private Sub txEncAgregados_KeyPress(ByRef KeyAscii As Short)
+    Private Sub txEncAgregados_KeyPress(ByRef KeyAscii As Short) Handles txEncAgregados.KeyPress
         ' Enter is swallowed so the multiline box keeps a single line. A typed period becomes a
         ' comma, the decimal separator the value is read with.
         If KeyAscii = 13 Then

@@ -517,6 +517,76 @@ Trata_Err:
 
     End Sub
 
+    Private Sub cmdGeraQL_Click() Handles cmdGeraQL.Click
+        ' Generates the initial planned staffing table of the competence from the option chosen
+        ' in optGeracao (0 register, 1 payroll, 2 the plan of txeCompetGeracao), replicated for
+        ' txMeses months ahead when chkGeraAvante is checked.
+        On Error GoTo Trata_Err
+
+        If liSituacao = 1 Then
+            VB6Methods.MsgBox6("Planejamento está Fechado!", MsgBoxStyle.Critical, "Crítica")
+            Exit Sub
+        End If
+        If oLib.CR_fValidaCompetencia(txeCompet.FormattedText) <> 0 Then
+            Call oErr.CR_ExibeErros(535, "", 16, "Critica", 1)
+            Exit Sub
+        End If
+
+        MousePointer = VBRUN.MousePointerConstants.vbHourglass
+        If fCriticaParametros() Then
+
+            If Not VB6Methods.IsNumeric6(txMeses.Text) Or chkGeraAvante.Value = 0 Then txMeses.Text = CStr(0)
+            If CShort(txMeses.Text) < 0 Or CShort(txMeses.Text) > 12 Then
+                VB6Methods.MsgBox6("Número de meses deve estar entre 1 e 12!", MsgBoxStyle.Critical, "Crítica")
+                GoTo Fim
+            End If
+
+            With CR77Lib.oProgresso
+                .CR_iAtivaGlobal = False
+                .CR_iPermiteInterromper = True
+                .CR_iTituloJanela = "Geração do QL Planejado Inicial"
+                .CR_iTituloProcesso = "Gerando..."
+
+                Call .CR_SetProgresso("", 0)
+            End With
+
+            With oQLP
+                If fInformado Then
+                    .PARInformado = 0
+                Else
+                    If opTpEncargo(0).Value = True Then
+                        .PARInformado = 1
+                    Else
+                        .PARInformado = 2
+                    End If
+                End If
+                .PARValorMedio = CShort(If(fValorMedio, 1, 0))
+                .PARPercEncargos = nEncargos
+                .PARQHAjuste = CDbl(txQHAjuste.Text)
+                .PARMesesAvante = CShort(txMeses.Text)
+                .CodEmpresa = HSIS.CodEmpresa
+                .Competencia = CInt(CRLib80.CRBiblioteca.GetTextBoxValue(txeCompet))
+                .QLP_GeraQuadroInicial(iOpcaoGeracao, Val(CRLib80.CRBiblioteca.GetTextBoxValue(txeCompetGeracao)), C_VincMovimQuadroVagas, chkQtdeQuadroVagas.Value)
+                If .Retorno = 0 Then
+                    CR77Lib.oAudit.CR_Registra("Quadro Lot.Planejado/Gera:" & txeCompet.FormattedText)
+                    sCarregaCompetencias()
+                    cmdFecha_Click()
+                    cmdBusca_Click()
+                End If
+            End With
+        End If
+
+Fim:
+        CR77Lib.oProgresso.CR_Termina()
+        MousePointer = VBRUN.MousePointerConstants.vbDefault
+        Exit Sub
+
+Trata_Err:
+        Call CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Gera Quadro Inicial", 0)
+        Resume Fim
+
+    End Sub
+
     Private Sub CRFILIAL1_Erro(ByVal CodErro As Integer, ByVal Descricao As String, ByVal OndeOcorreu As String, ByVal Tipo As Short) Handles CRFILIAL1.Erro
         ' **************************************************************************
         ' Procedimento: CRFILIAL.Erro()

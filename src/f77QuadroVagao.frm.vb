@@ -1065,4 +1065,19 @@ NoHabilitado:
             Next i
         End If
     End Function
+
+    Private Sub SSTab1_Click(ByRef PreviousTab As Short)
+        ' Select-all and clear-all read SSTab1.Tab themselves; changing tab needs nothing more.
+    End Sub
+
+    Private Sub ChkHabilitado_Click(ByRef Index As Short)
+        ' Reloads the list of its tab, with the disabled entries when the box is checked.
+        Dim iHab As Short = ChkHabilitado(Index).Value
+        Select Case Index
+            Case 0 : Call sListaLotacao(iHab)
+            Case 1 : Call sListaCargo(iHab)
+            Case 2 : Call sListaGPS(iHab)
+        End Select
+    End Sub
+
 End Class

@@ -1266,4 +1266,184 @@ sBuscaQuadro_Erro:
         End If
     End Sub
 
+    Private Sub grQdrVag_Click()
+        ' Keeps the keys of the clicked row (hidden columns 12 to 16) for Consultar and Excluir.
+        With grQdrVag
+            If .Row < 1 Then Exit Sub
+            lNroVaga = Val(.TextMatrix(.Row, 12))
+            lCodPessoa = Val(.TextMatrix(.Row, 13))
+            lCodPessoaAnt = lCodPessoa
+            lCompetOcup = Val(.TextMatrix(.Row, 14))
+            dtDataOcup = .TextMatrix(.Row, 15)
+            lCodRequisitante = Val(.TextMatrix(.Row, 16))
+        End With
+        If Not frEdicao.Visible Then CRTBAR1.CR_SetBarra(If(lNroVaga = 0, "1222201", "1112201"))
+    End Sub
+
+    Private Sub CRTBAR1_Clicado(ByVal Button As VBLibrary.VB6Button)
+
+        Select Case Button.Key
+
+            Case "SAI"
+                Unload6(Me)
+
+            Case "INCLUI"
+                If Not CR77Lib.CR_f76ChecaUsrPriv(lsUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivInclusao, 0) Then Exit Sub
+                ' A new vacancy takes the filial, lotação, tipo de pessoa and cargo of the filters.
+                If iNroFilial = 0 Then
+                    CR77Lib.oErr.CR_ExibeErros(577, "", 16, "Critica", 1) : Exit Sub
+                ElseIf sCodLotacao = "" Then
+                    CR77Lib.oErr.CR_ExibeErros(698, "", 16, "Critica", 1) : Exit Sub
+                ElseIf sTpPessoa = "" Then
+                    CR77Lib.oErr.CR_ExibeErros(700, "", 16, "Critica", 1) : Exit Sub
+                ElseIf sCodCargo = "" Then
+                    CR77Lib.oErr.CR_ExibeErros(699, "", 16, "Critica", 1) : Exit Sub
+                End If
+                sLimpaTela()
+                iModoEdicao = 1
+                lNroVaga = oOcpVag.GeraVaga(CR77LibLogin.HSIS.CodEmpresa)
+                lCodPessoa = 0 : lCodPessoaAnt = 0 : lCodAprovador = 0 : lCodRequisitante = 0
+                lCompetOcup = If(CRBiblioteca.GetTextBoxValue(txeCompet) = "", 0, CRBiblioteca.GetTextBoxValue(txeCompet))
+                fLoading = True
+                txNroVaga.Text = lNroVaga
+                txeDataCriacao.Text = Format6(Today, "dd/mm/yyyy")
+                fLoading = False
+                frEdicao.Visible = True
+                CRTBAR1.CR_SetBarra("2222101")
+
+            Case "EDITA"
+                If lNroVaga = 0 Then Exit Sub
+                iModoEdicao = 2
+                sMostraVaga()
+                frEdicao.Visible = True
+                CRTBAR1.CR_SetBarra("2222101")
+
+            Case "SALVA"
+                If Not CR77Lib.CR_f76ChecaUsrPriv(lsUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivInclusao, 0) Then Exit Sub
+                If fSalvaVaga() Then
+                    CR77Lib.oAudit.CR_Registra("Quadro de Vagas/" & If(iModoEdicao = 1, "Inclui", "Edita") & "/Vaga:" & lNroVaga)
+                    frEdicao.Visible = False
+                    sBuscaQuadro()
+                    CRTBAR1.CR_SetBarra("1222201")
+                End If
+
+            Case "CANCELA"
+                frEdicao.Visible = False
+                sLimpaTela()
+                CRTBAR1.CR_SetBarra(If(lNroVaga = 0, "1222201", "1112201"))
+
+            Case "EXCLUI"
+                If lNroVaga = 0 Then Exit Sub
+                If Not CR77Lib.CR_f76ChecaUsrPriv(lsUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivExclusao, 0) Then Exit Sub
+                If CR77Lib.oErr.CR_Msg(12, 292, "Confirmação") <> MsgBoxResult.Yes Then Exit Sub
+                oQdrVag.CodEmpresa = CR77LibLogin.HSIS.CodEmpresa
+                oQdrVag.NroVaga = lNroVaga
+                oQdrVag.Exclui()
+                If oQdrVag.Retorno = 0 Then
+                    CR77Lib.oAudit.CR_Registra("Quadro de Vagas/Exclui/Vaga:" & lNroVaga)
+                    lNroVaga = 0
+                    frEdicao.Visible = False
+                    sBuscaQuadro()
+                    CRTBAR1.CR_SetBarra("1222201")
+                End If
+
+            Case "IMPRIME"
+                If Not CR77Lib.CR_f76ChecaUsrPriv(lsUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivImpressao, 0) Then Exit Sub
+                f77QuadroVagaImp.Show(0, Nothing)
+
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Reads the vacancy lNroVaga and shows it in the edit frame.
+    ''' </summary>
+    Private Sub sMostraVaga()
+        sLimpaTela()
+        fLoading = True
+        With oQdrVag
+            .CodEmpresa = CR77LibLogin.HSIS.CodEmpresa
+            .NroVaga = lNroVaga
+            .TotalSet = False
+            .MontaSet()
+            If .Retorno = 0 Then
+                txNroVaga.Text = .NroVaga
+                txeDataCriacao.Text = Format6(.DataCriacao, "dd/mm/yyyy")
+                txDescricao.Text = .Descricao1Vaga & .Descricao2Vaga & .Descricao3Vaga & .Descricao4Vaga
+                txObservacao.Text = .Observacao1 & .Observacao2 & .Observacao3 & .Observacao4
+                chkDesabilitada.Value = If(.Desabilitada = 1, vbChecked, vbUnchecked)
+                txeDataDesabilitacao.Text = Format6(.DataDesabilitacao, "dd/mm/yyyy")
+                chkAprovada.Value = If(.Situacao = crEnumSituacaoVaga.crVagaAprovada, vbChecked, vbUnchecked)
+                chkReprovada.Value = If(.Situacao = crEnumSituacaoVaga.crVagaNaoAprovada, vbChecked, vbUnchecked)
+                txDataAprovacao.Text = Format6(.DataAprovacao, "dd/mm/yyyy")
+                lCodAprovador = .CodAprovador
+                lCodRequisitante = .CodRequisitante
+                chkOcupada.Value = If(.Ocupada = crEnumOcupacaoVaga.crVagaOcupada, vbChecked, vbUnchecked)
+                txeDataOcupacao.Text = Format6(dtDataOcup, "dd/mm/yyyy")
+            End If
+        End With
+        fLoading = False
+    End Sub
+
+    ''' <summary>
+    ''' Saves the edit frame into CES_QL_VAGA and, when an occupant is chosen, its occupation.
+    ''' </summary>
+    Private Function fSalvaVaga() As Boolean
+        Dim sDescr As String = txDescricao.Text
+        Dim sObs As String = txObservacao.Text
+        With oQdrVag
+            If iModoEdicao = 1 Then
+                .NroFilial = iNroFilial
+                .CodEmpLotacao = CR77Lib.P_EmpLotac
+                .CodLotacao = sCodLotacao
+                .TipoPessoa = sTpPessoa
+                .CodEmpCargo = CR77Lib.P_EmpCargo
+                .CodCargo = sCodCargo
+                .CompetenciaCriacao = lCompetOcup
+            End If
+            .CodEmpresa = CR77LibLogin.HSIS.CodEmpresa
+            .NroVaga = lNroVaga
+            .DataCriacao = fDataTela(txeDataCriacao)
+            .Descricao1Vaga = Mid(sDescr, 1, 245) : .Descricao2Vaga = Mid(sDescr, 246, 245)
+            .Descricao3Vaga = Mid(sDescr, 491, 245) : .Descricao4Vaga = Mid(sDescr, 736, 245)
+            .Observacao1 = Mid(sObs, 1, 245) : .Observacao2 = Mid(sObs, 246, 245)
+            .Observacao3 = Mid(sObs, 491, 245) : .Observacao4 = Mid(sObs, 736, 245)
+            .Desabilitada = If(chkDesabilitada.Value = vbChecked, 1, 0)
+            .DataDesabilitacao = fDataTela(txeDataDesabilitacao)
+            .CompetDesabilitacao = If(.DataDesabilitacao = "", 0, CInt(Format6(CDate(.DataDesabilitacao), "yyyymm")))
+            If chkAprovada.Value = vbChecked Then
+                .Situacao = crEnumSituacaoVaga.crVagaAprovada
+            ElseIf chkReprovada.Value = vbChecked Then
+                .Situacao = crEnumSituacaoVaga.crVagaNaoAprovada
+            Else
+                .Situacao = crEnumSituacaoVaga.crVagaNaoAvaliada
+            End If
+            .DataAprovacao = fDataTela(txDataAprovacao)
+            .CodAprovador = lCodAprovador
+            .Ocupada = If(chkOcupada.Value = vbChecked, crEnumOcupacaoVaga.crVagaOcupada, crEnumOcupacaoVaga.crVagaLivre)
+            .CodRequisitante = lCodRequisitante
+            .BuscaChave()
+            .Salva(If(iModoEdicao = 1, 1, 0))
+            If .Retorno <> 0 Then Exit Function
+        End With
+        If chkOcupada.Value = vbChecked And lCodPessoa <> 0 Then
+            With oOcpVag
+                .CodEmpresa = CR77LibLogin.HSIS.CodEmpresa
+                .NroVaga = lNroVaga
+                .Competencia = If(lCompetOcup = 0, CInt(Format6(Today, "yyyymm")), lCompetOcup)
+                .CodPessoa = lCodPessoa
+                .DataOcupacao = fDataTela(txeDataOcupacao)
+                .Salva(If(.BuscaChave(), 0, 1))
+                If .Retorno <> 0 Then Exit Function
+            End With
+        End If
+        fSalvaVaga = True
+    End Function
+
+    ''' <summary>
+    ''' The date typed in a dd/mm/yyyy box, or "" when the box is empty.
+    ''' </summary>
+    Private Function fDataTela(ByVal tx As VBLibrary.VB6MaskEdBox) As String
+        fDataTela = If(CRBiblioteca.GetTextBoxValue(tx) = "", "", tx.FormattedText)
+    End Function
+
 End Class

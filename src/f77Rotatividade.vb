@@ -702,5 +702,8 @@ L88_Retorna:
         End If
     End Sub
 
+    Private Sub cmdGrafico_Click()
+        ' The chart button stays hidden (designer Visible = False); there is no turnover chart.
+    End Sub
 
 End Class
