@@ -161,6 +161,8 @@ Friend Class MDIDesenv
 
         ' This must match the "D" test in mnuArqOpc_click so the first Bloqueia click locks.
         mnuArqOpc(3).Tag = "D"
+        ' Starts the inactivity and schedule check of Timer1, once a second.
+        Timer1.Interval = 1000
 
         Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
 
