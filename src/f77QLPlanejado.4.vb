@@ -86,7 +86,7 @@ Partial Friend Class f77QLPlanejado
         MousePointer = MousePointerConstants.vbHourglass
 
         With oQLP
-            .CodEmpresa = AdmAvc.CR77LibLogin.HSIS.CodEmpresa
+            .CodEmpresa = CR77LibLogin.HSIS.CodEmpresa
             ' With a typed-in budget every charge parameter is saved as zero, whatever the charge
             ' controls show.
             If fInformado Then

@@ -309,7 +309,7 @@ Incluir:
         mSql = mSql & " AND fihTipoFolhaSecund=tflCodFolha"
         mSql = mSql & " AND tflFolhaConsolidadora = %1"
 
-        If pQual = CR_CodRem Then
+        If pQual = crEnumQLGrupo.cr0Remuneracao Then
             mSql = mSql & " AND grrCodGrupo=%" & mCodGrupoRem
             mSql = mSql & " AND grrCodSubGrupo=%" & mCodSubGrupoRem
         Else

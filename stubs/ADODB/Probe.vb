@@ -1,4 +1,0 @@
-Namespace ADODB
-Public Class Probe
-End Class
-End Namespace
