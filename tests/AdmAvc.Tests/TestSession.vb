@@ -16,6 +16,7 @@ Friend Module TestSession
     ''' <summary>Connects as D_Main does (settings, data source AVC, boot), then sets a level-0 user and the company.</summary>
     Public Sub Abre(Optional empresa As String = "001")
         If Not mAberta Then
+            VBLibrary.VisualBasic6_Support.EnsureVB6LibraryInitialization()
             Assert.True(CR_f77BuscaConfiguracao())
             HConexLoginAtivo.FonteDados = "AVC"
             Assert.True(CR_f77AbreConexao(0, False, 0, False, "", ""))
