@@ -51,8 +51,18 @@ Namespace VBLibrary
             End If
         End Sub
 
+        ' As in VB6, a tick that comes while the Timer handler still runs (e.g. during a modal
+        ' dialog it opened) is dropped.
+        Private mNoEvento As Boolean
+
         Private Sub mTimer_Tick(sender As Object, e As EventArgs) Handles mTimer.Tick
-            RaiseEvent Timer()
+            If mNoEvento Then Exit Sub
+            mNoEvento = True
+            Try
+                RaiseEvent Timer()
+            Finally
+                mNoEvento = False
+            End Try
         End Sub
 
         Protected Overrides Sub Dispose(disposing As Boolean)
