@@ -14,20 +14,9 @@ Namespace CR77LibView
         ''' <summary>Monitor index of the MDI window.</summary>
         Public FMDINroTela As Short
 
-        ''' <summary>
-        ''' Keeps the MDI window and starts its Timer1 (1 s) when an inactivity or schedule lock is
-        ''' configured, since the program itself never starts it.
-        ''' </summary>
+        ''' <summary>Keeps the MDI window.</summary>
         Public Sub CR_s76SetMDI(frm As Object)
             FMDI = frm
-            If CR77Lib.I_TempoMaxInatividade > 0 OrElse CR77Lib.I_RestricaoHorario = 1 Then
-                Try
-                    FMDI.Timer1.Interval = 1000
-                    FMDI.Timer1.Enabled = True
-                Catch ex As Exception
-                    Trace.WriteLine("CR_s76SetMDI: " & ex.Message)
-                End Try
-            End If
         End Sub
 
         ''' <summary>

@@ -19,11 +19,10 @@ Namespace CR77LibWAPI
     Public Module CR77LibWAPIGeral
 
         ''' <summary>
-        ''' Titles of the stand-in programs started by the module that are running now (e.g. the
-        ''' calculator stand-in adds "Calculadora" when it opens and removes it when it closes).
-        ''' CR_f76Executando looks here besides the open forms.
+        ''' Folder where the stand-in programs the module starts (e.g. the calculator stand-in,
+        ''' stubs/Calc) register their window title in a file holding their process id while open.
         ''' </summary>
-        Public ProgramasEmExecucao As New List(Of String)
+        Public ReadOnly PastaProgramas As String = IO.Path.Combine(IO.Path.GetTempPath(), "CRProgramas")
 
         Private mUltimaEntrada As Integer = Environment.TickCount
         Private mFiltro As FiltroEntrada
@@ -41,11 +40,15 @@ Namespace CR77LibWAPI
 
         ''' <summary>True when an open form of this process, or a running stand-in program, has that title.</summary>
         Public Function CR_f76Executando(titulo As String) As Boolean
-            SyncLock ProgramasEmExecucao
-                For Each p As String In ProgramasEmExecucao
-                    If String.Equals(p, titulo, StringComparison.OrdinalIgnoreCase) Then Return True
-                Next
-            End SyncLock
+            Dim arquivo As String = IO.Path.Combine(PastaProgramas, titulo)
+            If IO.File.Exists(arquivo) Then
+                Try
+                    Diagnostics.Process.GetProcessById(CInt(IO.File.ReadAllText(arquivo)))
+                    Return True
+                Catch ex As Exception
+                    ' The program ended without removing its file.
+                End Try
+            End If
             For Each f As Form In Application.OpenForms
                 If String.Equals(f.Text, titulo, StringComparison.OrdinalIgnoreCase) Then Return True
             Next
