@@ -39,6 +39,9 @@ Partial Friend Class f77Competencia
                     Exit Sub
                 End If
 
+                ' Loaded first (as VB6 does on the first reference to its controls), so its
+                ' Form_Load does not clear the values set below when Show runs.
+                VBLibrary.VB6Methods.Load6(f77PerfilEdita)
                 ' On tab 1 only the activity group is passed to the edit form. On tab 2 the factor
                 ' group is passed as well.
                 If SSTab1.Tab = 1 And sCodGrupo <> "" Then
@@ -590,6 +593,7 @@ L_ERR_Handler:
         ' after editing.
         sCodFator = ""
         If GridFat.TextMatrix(GridFat.RowSel, 0) <> "" Then
+            VBLibrary.VB6Methods.Load6(f77PerfilEdita)
             f77PerfilEdita.lblCodGrupoAtv.Caption = sCodGrupo
             f77PerfilEdita.lblGrupoAtv.Caption = sNomeGrupo
             f77PerfilEdita.lblCodGrupoFator.Caption = sCodGrupoFator
