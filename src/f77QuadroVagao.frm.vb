@@ -12,7 +12,7 @@ Partial Friend Class f77QuadroVagaImp
     Dim bRestr As Boolean
     Dim vTpPess() As Object
     Dim vEmpresa() As String
-    Dim vFilial() As Short
+    Dim vFilial() As String
     Dim vCargo() As String
     Dim vLotacao() As String
     Dim vGPS() As String
