@@ -107,7 +107,7 @@ Module D_DES
 
         'Inserido 05/10/2011
         '  * && bds30 QuadroVagas */
-        D_Rec(14).CodRecurso = "QDRVAGAS"
+        D_Rec(16).CodRecurso = "QDRVAGAS"
         D_Rec(15).CodRecurso = "QDRVAGASINI"
 
         With oRecurso
@@ -155,8 +155,8 @@ Module D_DES
                     Case "ORGANO" ' * && PRM42 */
                         D_Rec(9).Privilegio = .PrivilegioIndividual
                     Case "QDRVAGAS" ' * && DS0030 */
-                        D_Rec(14).Privilegio = .PrivilegioIndividual
-                    Case "QDRVAGAINI" ' * && DS0060 */
+                        D_Rec(16).Privilegio = .PrivilegioIndividual
+                    Case "QDRVAGASINI" ' * && DS0060 */
                         D_Rec(15).Privilegio = .PrivilegioIndividual
                     Case "RELAT" ' * && PRM35 */
                         D_Rec(10).Privilegio = .PrivilegioIndividual
@@ -303,7 +303,7 @@ Module D_DES
                         If Not CR_f76ChecaUsrPriv(D_Rec(i).Privilegio, CRSegMgr80.crEnumPrivilegios.crPrivAlteracao, 1) Then FMDI.mnuLotOpcQdrVagas_000.Enabled = False
                     End If
 
-                Case "QDRVAGAINT" ' * && DS0060 */
+                Case "QDRVAGASINI" ' * && DS0060 */
 
                     D_Priv.GerQuadroVagas = D_Rec(i).Privilegio
                     If Not Desab Then

@@ -553,6 +553,8 @@ TrataErro:
 						Else
 							GoTo FsAnt
 						End If
+					Else
+						GoTo FsAnt
 					End If
 				Else
 					CR77Lib.oAudit.CR_Registra("Módulo bloqueado por entrada em horário restrito")

@@ -462,20 +462,20 @@ Namespace CR77Lib
         End Function
 
         ''' <summary>
-        ''' True when now is inside the user's allowed hours (CR_HORARIO_ACESSO; a user without rows
-        ''' has no restriction). Also True while generation screens are open, so a long generation is
-        ''' not locked in the middle.
+        ''' True when the schedule restriction applies: now is outside the user's allowed hours
+        ''' (CR_HORARIO_ACESSO; a user without rows has no restriction). False while generation screens
+        ''' are open, so a long generation is not locked in the middle.
         ''' </summary>
         Public Function CR_f77VerificaRestrHorario(usuario As String, procGeracaoAtivo As Integer) As Boolean
-            If procGeracaoAtivo > 0 Then Return True
+            If procGeracaoAtivo > 0 Then Return False
             Try
                 Dim total As Long = CLng(CrBanco.Valor("SELECT COUNT(*) AS n FROM CR_HORARIO_ACESSO WHERE CodUsuario = ?", "n", 0, UCase(usuario)))
-                If total = 0 Then Return True
+                If total = 0 Then Return False
                 Dim dentro As Long = CLng(CrBanco.Valor("SELECT COUNT(*) AS n FROM CR_HORARIO_ACESSO WHERE CodUsuario = ? AND (DiaSemana = 0 OR DiaSemana = DAYOFWEEK(NOW())) AND CURTIME() BETWEEN HoraInicio AND HoraFim", "n", 0, UCase(usuario)))
-                Return dentro > 0
+                Return dentro = 0
             Catch ex As Exception
                 Trace.WriteLine("CR_f77VerificaRestrHorario: " & ex.Message)
-                Return True
+                Return False
             End Try
         End Function
 
