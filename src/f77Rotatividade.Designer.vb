@@ -377,7 +377,6 @@ Partial Class f77Rotatividade
         'SSTab1_TabPage1
         '
         Me.SSTab1_TabPage1.BackColor = System.Drawing.SystemColors.Control
-        Me.SSTab1_TabPage1.Controls.Add(Me.frDetalhe)
         Me.SSTab1_TabPage1.Controls.Add(Me.Label13)
         Me.SSTab1_TabPage1.Controls.Add(Me.frParametros)
         Me.SSTab1_TabPage1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -796,6 +795,7 @@ Partial Class f77Rotatividade
         Me.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
         Me.BorderStyle = VBLibrary.VBRUN.FormBorderStyleConstants.FixedSingle
         Me.ClientSize = New System.Drawing.Size(862, 463)
+        Me.Controls.Add(Me.frDetalhe)
         Me.Controls.Add(Me.CRTBAR1)
         Me.Controls.Add(Me.Picture1)
         Me.Controls.Add(Me.CRLOT1)

@@ -641,6 +641,7 @@ L99_FIMLOTACAO:
         CRTBAR1.CR_SetBarra("0000001")
 
 L99_BuscaRot:
+        lfLoading = False
         MousePointer = 0
         Exit Sub
 

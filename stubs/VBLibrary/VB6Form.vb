@@ -126,6 +126,15 @@ Namespace VBLibrary
             End Set
         End Property
 
+        ''' <summary>VB6 forms never size themselves to their contents: the designers' AutoSize is not applied.</summary>
+        Public Overrides Property AutoSize As Boolean
+            Get
+                Return False
+            End Get
+            Set(value As Boolean)
+            End Set
+        End Property
+
         ''' <summary>The tool tip the designers attach tips to.</summary>
         Public ReadOnly Property ToolTip1 As ToolTip
             Get

@@ -1,4 +1,4 @@
-Imports System.Reflection
+﻿Imports System.Reflection
 Imports System.Runtime.ExceptionServices
 Imports Xunit
 
@@ -609,7 +609,7 @@ Public Class MainWindowTests
         Sessao()
         TestSession.Sql("INSERT INTO CR_OPCAO_MODULO (NroModulo, Grupo, Item, Valor) VALUES (15, 4, 6, '1')")
         Dim abertas As New List(Of String)
-        Dim quadroVagas As String = ""
+        Dim quadroVagas As String = "", alturas As String = ""
         Try
             NaJanela(Sub(mdi)
                          EscolheEmpresa(mdi, "T5A")
@@ -632,6 +632,14 @@ Public Class MainWindowTests
                              Dim f As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.GetType().Name = p.Key AndAlso x.Visible)
                              If f IsNot Nothing Then
                                  abertas.Add(p.Key)
+                                 ' The grid (at least its designed 333 px) and the tree fill their forms.
+                                 If TypeOf f Is f77QLExistente Then
+                                     Dim q = DirectCast(f, f77QLExistente)
+                                     alturas &= (q.grQLE.Height >= 333 * 15 AndAlso q.grQLE.Height = q.ScaleHeight - q.grQLE.Top - 120) & "|"
+                                 ElseIf TypeOf f Is F76Organograma Then
+                                     Dim o = DirectCast(f, F76Organograma)
+                                     alturas &= (o.TVOrg.Height > 0 AndAlso o.TVOrg.Height = o.ScaleHeight - (o.TVOrg.Top + 120))
+                                 End If
                                  TestSession.Resposta = MsgBoxResult.No
                                  VBLibrary.VB6Methods.Unload6(f)
                                  If Not f.IsDisposed Then f.Dispose()
@@ -643,6 +651,7 @@ Public Class MainWindowTests
             TestSession.Sql("DELETE FROM CR_OPCAO_MODULO WHERE NroModulo = 15 AND Grupo = 4 AND Item = 6")
         End Try
         Assert.Equal("True|1", quadroVagas)
+        Assert.Equal("True|True", alturas)
         Assert.Equal({"f77QLControle", "f77CargoDescricaoNovo", "f77Competencia", "f77DistribuicaoSalarial", "f77EncargosLotacao", "f77EncargosFilial",
                       "f77QLPlanejado", "f77QLExistente", "f77Rotatividade", "f76Organograma", "f77QuadroVagas", "f77GeracaoQuadroVagas"}, abertas.ToArray())
     End Sub

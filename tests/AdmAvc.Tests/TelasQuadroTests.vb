@@ -312,6 +312,15 @@ Public Class TelasQuadroTests
             ' L1: E=(21+20)/2=20.5, 3*100/20.5=14.63; L2: E=10.5, 100/10.5=9.52; total 400/31=12.90.
             Assert.Equal({"1-Matriz T3", "     L1-Vendas|14,63", "     L2-Compras|9,52", "TOTAIS|12,90|0,00|0,00|0,00|0,00|0,00|0,00|0,00|0,00|0,00|0,00|0,00"},
                          Linhas(f.grRot).ToArray())
+            ' J53: a click on L1's index shows its detail over the grid, on the tab the user is on.
+            f.grRot.Row = 2
+            f.grRot.Col = 1
+            GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.grRot, {EventArgs.Empty})
+            Assert.True(f.frDetalhe.Visible AndAlso f.frDetalhe.Parent.ClientRectangle.Contains(f.frDetalhe.Bounds))
+            Assert.Equal("14,63", f.lblIndice.Caption)
+            ' J52: the formula changed after a search rebuilds the grid, M=(A+D)/2: 2.5*100/20.5, 0.5*100/10.5.
+            f.chkAdm.Value = 1
+            Assert.Equal({"     L1-Vendas|12,19", "     L2-Compras|4,76"}, Linhas(f.grRot).Skip(1).Take(2).ToArray())
         Finally
             VBLibrary.VB6Methods.Unload6(f)
         End Try
