@@ -194,7 +194,7 @@ Module D_DES
 
                     P_PrivFatGraus = D_Rec(i).Privilegio
                     If Not Desab Then
-                        If Not CR_f76ChecaUsrPriv(P_PrivFatGraus, CRSegMgr80.crEnumPrivilegios.crPrivAlteracao, 1) Then FMDI.mnuCrgOpc_000.Enabled = False
+                        If Not CR_f76ChecaUsrPriv(P_PrivFatGraus, CRSegMgr80.crEnumPrivilegios.crPrivAlteracao, 1) Then FMDI.mnuCadOpc_000.Enabled = False
                     End If
 
                 Case "COMPET" ' * && PRM03 */

@@ -308,6 +308,7 @@ L1:
                 Me.lblResponsavel.Caption = .QLPResponsavel
                 Me.lblQLPlanejado.Caption = CStr(.QLPQuantidade)
                 Me.lblQLExistente.Caption = CStr(.Quantidade)
+                Me.picDados.Visible = True
             End If
 		End With
 	End Sub

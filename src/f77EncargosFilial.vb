@@ -198,7 +198,7 @@ TrataErro:
 
         On Error Resume Next
 
-        My.Forms.f77EncargosLotacao = Nothing
+        My.Forms.f77EncargosFilial = Nothing
 
         Me.MousePointer = MousePointerConstants.vbDefault
     End Sub

@@ -664,7 +664,7 @@ Public Class MainWindowTests
         HSIS.UsrNome = "T5RES"
         HSIS.UsrNivel = 1
         TestSession.Sql("INSERT INTO CR_RECURSO_USUARIO (NroModulo, CodUsuario, CodRecurso, Privilegio) VALUES " &
-                        "(15,'T5RES','COMPET','L'),(15,'T5RES','QDRVAGASINI','L'),(15,'T5RES','CRGDESCR','L'),(15,'T5RES','QLEXISTE','')")
+                        "(15,'T5RES','COMPET','L'),(15,'T5RES','FATGRAU','L'),(15,'T5RES','QDRVAGASINI','L'),(15,'T5RES','CRGDESCR','L'),(15,'T5RES','QLEXISTE','')")
         Dim estado As String = "", priv As String = ""
         NaJanela(Sub(mdi)
                      EscolheEmpresa(mdi, "T5A")
@@ -675,9 +675,9 @@ Public Class MainWindowTests
                      priv = D_DES.D_Priv.Competencias & "|" & D_DES.D_Priv.GerQuadroVagas & "|" & D_DES.D_Priv.QuadroVagas
                  End Sub)
         TestSession.Sql("DELETE FROM CR_RECURSO_USUARIO WHERE CodUsuario = 'T5RES'")
-        ' Cadastros on; Competências off (COMPET read only); Descrição and its button off; Distribuição on;
+        ' Cadastros on; Fatores e Graus off (FATGRAU read only); Competências off (COMPET read only); Descrição and its button off; Distribuição on;
         ' QL Existente and its button off; Situação on; Quadro de Vagas on, Geração Quadro Inicial off, parent on.
-        Assert.Equal("True|True|False|False|False|True|False|False|True|True|False|True", estado)
+        Assert.Equal("True|False|False|False|False|True|False|False|True|True|False|True", estado)
         Assert.Equal("L|L|LAIER", priv)
     End Sub
 

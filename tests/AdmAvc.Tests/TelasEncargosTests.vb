@@ -292,6 +292,13 @@ Public Class TelasEncargosTests
             Assert.Equal("0.250000|80.50", CStr(TestSession.Valor("SELECT CONCAT(PercEncargo,'|',VlrEncargo1) AS v FROM CES_QL_FILIAL_ENCARGO WHERE CodEmpresa='T2A' AND NroFilial=2 AND CodEncargo='T2E1'")))
             Assert.Equal(1, CInt(TestSession.Valor("SELECT COUNT(*) AS v FROM CES_QL_FILIAL_ENCARGO WHERE CodEmpresa='T2A'")))
             Assert.Equal("2|Filial Sul|T2E1|INSS T2|0,2500|80,50", Linha(f.grCot, 2, 0, 1, 2, 3, 4, 5))
+
+            ' Closing it leaves the lotação screen, open from the menu, alone.
+            Dim lotacao As f77EncargosLotacao = AdmAvc.My.MyProject.Forms.f77EncargosLotacao
+            lotacao.Show(0)
+            VBLibrary.VB6Methods.Unload6(f)
+            Assert.False(lotacao.IsDisposed)
+            VBLibrary.VB6Methods.Unload6(lotacao)
         Finally
             VBLibrary.VB6Methods.Unload6(f)
         End Try

@@ -134,6 +134,13 @@ Public Class TelasVagasTests
             f.TVOrg.SelectedNode = l1
             Assert.Equal("", f.lblLotacao.Caption)
             Assert.Equal("", f.lblQLPlanejado.Caption)
+
+            ' A click hides the info box; the next lotação shown brings it back.
+            GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.picDados, {EventArgs.Empty})
+            Assert.False(f.picDados.Visible)
+            f.TVOrg.SelectedNode = l2
+            Assert.True(f.picDados.Visible)
+            Assert.Equal("3", f.lblQLPlanejado.Caption)
             Assert.Empty(TestSession.Mensagens)
         Finally
             VBLibrary.VB6Methods.Unload6(f)
