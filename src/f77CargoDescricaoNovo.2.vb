@@ -245,6 +245,7 @@ L6:
         End With
 
         oModObj.CR_fGetMascEdicao(11, "global", sCBOmask, sCBOFormat)
+        D_DES.D_crgCboFormat = sCBOFormat
 
         opDescr(0).Value = True
 
@@ -436,6 +437,10 @@ L6:
                     'SE cargo nao encontrato em cpcargo, entao nao existe em crgdescr
                     'boto de modo de edicao flag
                     liModoEdicao = 1
+                    ' Nothing of the previous job's factors carries over to this one.
+                    sGrupoFatores = ""
+                    TxPontosEsp.Text = ""
+                    TxPontosEssen.Text = ""
                     SSTab1.TabEnabled(1) = False
                     SSTab1.TabEnabled(2) = False
                     SSTab1.TabEnabled(3) = False

@@ -319,6 +319,11 @@ Public Class TelasCargosTests
         Try
             f = New f77CargoDescricaoNovo
             f.Show(0)
+            ' Another job, described with its factors, is shown first.
+            TestSession.Sql("INSERT INTO CES_CARGO_DESCRICAO (CodEmpresa, CodCargo, DataDescricao, DescrSumaria, Pontuacao, GrupoFatores) VALUES ('T1B','102','2024-01-10','Auxilia',22,'T1GX')")
+            f.txCodigo.Text = "102"
+            TeclaEnter(f.txCodigo)
+            Assert.Equal("22", f.TxPontosEsp.Text)
             ' J20: the job comes from the pick list.
             t = QuandoAbrir("JanelaLista", Sub(j) EscolheNaLista(j, "101"))
             f.cmdPList(0).Value = True
@@ -349,6 +354,7 @@ Public Class TelasCargosTests
             Assert.Equal(New String("s"c, 250), rs.Fields("DescrSumaria").Value)
             Assert.Equal("fim do sumario", rs.Fields("DescrSumaria2").Value)
             Assert.Equal("Superior completo", rs.Fields("DescrRequis1").Value)
+            Assert.Equal("0|", rs.Fields("Pontuacao").Value & "|" & rs.Fields("GrupoFatores").Value)
             Assert.Equal(2L, CLng(TestSession.Valor("SELECT COUNT(*) AS v FROM CES_CARGO_DESCR_DET WHERE CodEmpresa='T1B' AND CodCargo='101'")))
             Assert.Equal("segundo segmento", TestSession.Valor("SELECT TextoSegmento AS v FROM CES_CARGO_DESCR_DET WHERE CodEmpresa='T1B' AND CodCargo='101' AND NroSegmento=2"))
         Finally
@@ -440,6 +446,8 @@ Public Class TelasCargosTests
         Dim codAntes As String = D_DES.D_crgCodCargo
         Dim f As f77CargoDescricaoNovo = Nothing
         Dim imp As f77CargoDescricaoImprime = Nothing
+        TestSession.Sql("DELETE FROM CR_MASCARA_EDICAO WHERE NroMascara=11",
+                        "INSERT INTO CR_MASCARA_EDICAO VALUES (11,'global','####-##','@@@@\-@@  ')")
         Try
             f = New f77CargoDescricaoNovo
             f.Show(0)
@@ -457,11 +465,14 @@ Public Class TelasCargosTests
             Assert.Contains("Fórmula de seleção: {CES_CARGO.CodEmpresa} = 'T1B' and {CES_CARGO.CodCargo} = '101'", pedido)
             Assert.Contains("[1] NomEmpr= 'Empresa T1B'", pedido)
             Assert.Contains("[2] CodEmpLocal= 'T1B'", pedido)
+            ' The CBO mask the description screen read, in the report's notation.
+            Assert.Contains("[0] maskImpCBO= 'XXXX-XX'", pedido)
         Finally
             FechaPreviews()
             Fecha(imp)
             Fecha(f)
             D_DES.D_crgCodCargo = codAntes
+            TestSession.Sql("DELETE FROM CR_MASCARA_EDICAO WHERE NroMascara=11")
             LimpaCargos()
         End Try
     End Sub
