@@ -16,7 +16,7 @@ Friend Class f77DistribuicaoSalarial
     Private FreqModa As Integer
     Private FreqTotal As Integer
     Private VlrAcum As Double
-    Private moda As Integer
+    Private moda As Double
     Private WithEvents oDstSal As o76DistribSalarial
 #End Region
 
@@ -444,8 +444,7 @@ MostraLinha:
         Grid1.Col = 2
         Grid1.set_ColAlignment(2, 7) 'flxAlignRightCenter
         Grid1.Text = oDstSal.Frequencia
-        ' Strict ">" keeps the first value met among equal top frequencies. moda is an Integer, so
-        ' the value stored is VALOR rounded to a whole number.
+        ' Strict ">" keeps the first value met among equal top frequencies.
         If oDstSal.Frequencia > FreqModa Then
             FreqModa = oDstSal.Frequencia
             moda = oDstSal.VALOR

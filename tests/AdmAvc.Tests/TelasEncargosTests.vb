@@ -77,10 +77,10 @@ Public Class TelasEncargosTests
                         "INSERT INTO PESSOA_FUNC (pfuCodPessoa, pfuDtInicioContrato, pfuCodLotacao, pfuTipoSalario) VALUES " &
                         "(92001,'2020-01-01','01','2'),(92002,'2021-05-10','01','2'),(92003,'2019-02-01','02','2'),(92004,'2022-07-01','02','1'),(92005,'2018-01-01','01','2')",
                         "INSERT INTO PESSOA_FIS_FUNC (pffCodPessoa, pffCodCargo, pffValorSalario, pffDtRescisao) VALUES " &
-                        "(92001,'C1',1000,NULL),(92002,'C1',1000,NULL),(92003,'C2',1500,NULL),(92004,'C3',10,NULL),(92005,'C1',9000,'2024-01-31')",
+                        "(92001,'C1',1000.60,NULL),(92002,'C1',1000.60,NULL),(92003,'C2',1500,NULL),(92004,'C3',10,NULL),(92005,'C1',9000,'2024-01-31')",
                         "INSERT INTO FICHAFINANC_HEADER (fihCodPessoa, fihDataCompet, fihTipoFolhaSecund, fihCaracFolha, fihDtInicVigencia, fihCodEmpresa, fihNroFilial, fihCodLotacao, fihCodCargo, fihTipoPessoa, fihSalario, fihTipoSalario) VALUES " &
-                        "(92001,202403,'T2F',0,'2024-03-01','" & empresa & "',1,'01','C1','1',1000,'2')," &
-                        "(92002,202403,'T2F',0,'2024-03-01','" & empresa & "',1,'01','C1','1',1000,'2')," &
+                        "(92001,202403,'T2F',0,'2024-03-01','" & empresa & "',1,'01','C1','1',1000.60,'2')," &
+                        "(92002,202403,'T2F',0,'2024-03-01','" & empresa & "',1,'01','C1','1',1000.60,'2')," &
                         "(92003,202403,'T2F',0,'2024-03-01','" & empresa & "',1,'02','C2','1',1500,'2')," &
                         "(92004,202403,'T2F',0,'2024-03-01','" & empresa & "',1,'02','C3','1',10,'1')," &
                         "(92005,202403,'T2F',0,'2024-03-01','" & empresa & "',1,'01','C1','1',9000,'2')")
@@ -100,16 +100,16 @@ Public Class TelasEncargosTests
             f.cmdGeraDistribuicao.Value = True
 
             Assert.Empty(TestSession.Mensagens)
-            ' The dismissed person (92005) is left out; the hourly one is 10 x 220.
+            ' The dismissed person (92005) is left out; the hourly one is 10 x 220; the mode keeps its cents.
             Assert.Equal(4, CInt(TestSession.Valor("SELECT COUNT(*) AS v FROM CES_DISTRIB_SALARIAL WHERE CodEmpresa='T2A' AND IdentUsuario='TESTE'")))
-            Assert.Equal(5700D, CDec(TestSession.Valor("SELECT SUM(Valor) AS v FROM CES_DISTRIB_SALARIAL WHERE CodEmpresa='T2A' AND IdentUsuario='TESTE'")))
-            Assert.Equal("1|1.000,00|2", Linha(f.Grid1, 1, 0, 1, 2))
+            Assert.Equal(5701.2D, CDec(TestSession.Valor("SELECT SUM(Valor) AS v FROM CES_DISTRIB_SALARIAL WHERE CodEmpresa='T2A' AND IdentUsuario='TESTE'")))
+            Assert.Equal("1|1.000,60|2", Linha(f.Grid1, 1, 0, 1, 2))
             Assert.Equal("2|1.500,00|1", Linha(f.Grid1, 2, 0, 1, 2))
             Assert.Equal("3|2.200,00|1", Linha(f.Grid1, 3, 0, 1, 2))
             Assert.Equal("Frequência|4", Linha(f.Grid1, 5, 1, 2))
-            Assert.Equal("Massa|5.700,00", Linha(f.Grid1, 6, 1, 2))
-            Assert.Equal("M.A.P.|1.425,00", Linha(f.Grid1, 7, 1, 2))
-            Assert.Equal("MODA|1.000,00", Linha(f.Grid1, 8, 1, 2))
+            Assert.Equal("Massa|5.701,20", Linha(f.Grid1, 6, 1, 2))
+            Assert.Equal("M.A.P.|1.425,30", Linha(f.Grid1, 7, 1, 2))
+            Assert.Equal("MODA|1.000,60", Linha(f.Grid1, 8, 1, 2))
 
             ' Print (J29): the report request carries this user's rows and the totals shown.
             Dim antes As Integer = Application.OpenForms.Count
@@ -122,9 +122,9 @@ Public Class TelasEncargosTests
             Assert.Contains("{CES_DISTRIB_SALARIAL.CodEmpresa} ='T2A' AND {CES_DISTRIB_SALARIAL.IdentUsuario}='TESTE'", texto)
             Assert.Contains("AbrangDistrEmpresa= 'Resumo Empresa'", texto)
             Assert.Contains("Frequencia= 4", texto)
-            Assert.Contains("Massa= '5.700,00'", texto)
-            Assert.Contains("MAP= '1.425,00'", texto)
-            Assert.Contains("Moda= '1.000,00'", texto)
+            Assert.Contains("Massa= '5.701,20'", texto)
+            Assert.Contains("MAP= '1.425,30'", texto)
+            Assert.Contains("Moda= '1.000,60'", texto)
             Assert.Empty(TestSession.Mensagens)
             Dim rel As CRRelMgr80.CRGerenciadorRelatorios = GetType(f77DistribuicaoSalarial).GetField("Report1", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
             IO.File.Delete(rel.ArquivoPedido)
