@@ -134,6 +134,8 @@ TrataErro:
             liItemBD = .CR_SetProgresso("", 0)
         End With
 
+        ' The new vacancies start from a clean object, not from the table just replaced.
+        oQdrVag = New o77QuadroVagas With {.BDClasse = HSIS.BDClasse, .BDConexao = HSIS.BDConexao}
         With oQdrVag
             .CodEmpresa = If(opAbrang(0).Value = True, "", HSIS.CodEmpresa)
             .Competencia = CRLib80.CRBiblioteca.GetTextBoxValue(txeCompet)

@@ -259,9 +259,9 @@ Public Class TelasVagasTests
         Pessoa("T4B", 940411, 6001, "BIA PRIMEIRA", "2020-01-01")
         Pessoa("T4B", 940412, 6002, "CAIO SEGUNDO", "2021-06-01")
         Pessoa("T4B", 940413, 6003, "DANI DESLIGADA", "2019-01-01", "'2023-12-31'")
-        ' An old table of the company, to be replaced.
-        TestSession.Sql("INSERT INTO CES_QL_VAGA (CodEmpresa, NroVaga, CodEmpLotacao, CodLotacao, TipoPessoa, CodEmpCargo, CodCargo, NroFilial, CompetenciaCriacao, Situacao, Ocupada) " &
-                        "VALUES ('T4B',7,'T4B','T4L1','T4','T4B','T4C1',1,202001,1,0)")
+        ' An old table of the company, to be replaced; nothing of its vacancy passes to the new ones.
+        TestSession.Sql("INSERT INTO CES_QL_VAGA (CodEmpresa, NroVaga, CodEmpLotacao, CodLotacao, TipoPessoa, CodEmpCargo, CodCargo, NroFilial, CompetenciaCriacao, Situacao, Ocupada, Descricao1Vaga, Observacao1, CodRequisitante, CompetDesabilitacao, DataDesabilitacao) " &
+                        "VALUES ('T4B',7,'T4B','T4L1','T4','T4B','T4C1',1,202001,1,0,'Analista antigo','Obs antiga',7702,202312,'2023-12-31')")
         Dim f As New f77GeracaoQuadroVagas
         Try
             f.Show(0)
@@ -275,6 +275,7 @@ Public Class TelasVagasTests
             Assert.Equal({"Confirmação|Já existe um quadro de vagas! Sobrepõe o quadro atual pela nova geração?"}, TestSession.Mensagens.ToArray())
             Assert.Equal("1:1:T4B:T4L1:T4:T4B:T4C1:202403:2024-03-01:1:1:0,2:1:T4B:T4L1:T4:T4B:T4C1:202403:2024-03-01:1:1:0",
                          TestSession.Valor("SELECT GROUP_CONCAT(CONCAT_WS(':',NroVaga,NroFilial,CodEmpLotacao,CodLotacao,TipoPessoa,CodEmpCargo,CodCargo,CompetenciaCriacao,DataCriacao,Situacao,Ocupada,Desabilitada) ORDER BY NroVaga) AS v FROM CES_QL_VAGA WHERE CodEmpresa='T4B'"))
+            Assert.Equal("::0:0:-", TestSession.Valor("SELECT CONCAT_WS(':',MAX(Descricao1Vaga),MAX(Observacao1),MAX(CodRequisitante),MAX(CompetDesabilitacao),IFNULL(MAX(DataDesabilitacao),'-')) AS v FROM CES_QL_VAGA WHERE CodEmpresa='T4B'"))
             Assert.Equal("1:202403:940411:2024-03-01,2:202403:940412:2024-03-01",
                          TestSession.Valor("SELECT GROUP_CONCAT(CONCAT_WS(':',NroVaga,Competencia,CodPessoa,DataOcupacao) ORDER BY NroVaga) AS v FROM CES_QL_VAGA_OCUPACAO WHERE CodEmpresa='T4B'"))
         Finally
