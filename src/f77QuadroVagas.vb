@@ -1319,7 +1319,7 @@ sBuscaQuadro_Erro:
                 CRTBAR1.CR_SetBarra("2222101")
 
             Case "SALVA"
-                If Not CR77Lib.CR_f76ChecaUsrPriv(lsUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivInclusao, 0) Then Exit Sub
+                If Not CR77Lib.CR_f76ChecaUsrPriv(lsUsrPrivInd, If(iModoEdicao = 1, CRSegMgr80.crEnumPrivilegios.crPrivInclusao, CRSegMgr80.crEnumPrivilegios.crPrivAlteracao), 0) Then Exit Sub
                 If fSalvaVaga() Then
                     CR77Lib.oAudit.CR_Registra("Quadro de Vagas/" & If(iModoEdicao = 1, "Inclui", "Edita") & "/Vaga:" & lNroVaga)
                     frEdicao.Visible = False
@@ -1336,6 +1336,18 @@ sBuscaQuadro_Erro:
                 If lNroVaga = 0 Then Exit Sub
                 If Not CR77Lib.CR_f76ChecaUsrPriv(lsUsrPrivInd, CRSegMgr80.crEnumPrivilegios.crPrivExclusao, 0) Then Exit Sub
                 If CR77Lib.oErr.CR_Msg(12, 292, "Confirmação") <> MsgBoxResult.Yes Then Exit Sub
+                ' Its occupations go with it, so the number, handed out again, brings no occupant.
+                With oOcpVag
+                    .CodEmpresa = CR77LibLogin.HSIS.CodEmpresa
+                    .NroVaga = lNroVaga
+                    .Competencia = 0
+                    .TotalSet = True
+                    .MontaSet()
+                    Do While .Retorno = 0
+                        .Exclui()
+                        .LeProximo()
+                    Loop
+                End With
                 oQdrVag.CodEmpresa = CR77LibLogin.HSIS.CodEmpresa
                 oQdrVag.NroVaga = lNroVaga
                 oQdrVag.Exclui()
@@ -1358,6 +1370,8 @@ sBuscaQuadro_Erro:
     ''' Reads the vacancy lNroVaga and shows it in the edit frame.
     ''' </summary>
     Private Sub sMostraVaga()
+        ' The row's occupant, which sLimpaTela clears.
+        Dim lOcupante As Integer = lCodPessoa
         sLimpaTela()
         fLoading = True
         With oQdrVag
@@ -1375,8 +1389,9 @@ sBuscaQuadro_Erro:
                 chkAprovada.Value = If(.Situacao = crEnumSituacaoVaga.crVagaAprovada, vbChecked, vbUnchecked)
                 chkReprovada.Value = If(.Situacao = crEnumSituacaoVaga.crVagaNaoAprovada, vbChecked, vbUnchecked)
                 txDataAprovacao.Text = Format6(.DataAprovacao, "dd/mm/yyyy")
-                lCodAprovador = .CodAprovador
-                lCodRequisitante = .CodRequisitante
+                CRMATR1.CR_SetPessoa(lOcupante)
+                CRMATR2.CR_SetPessoa(.CodAprovador)
+                CRMATR3.CR_SetPessoa(.CodRequisitante)
                 chkOcupada.Value = If(.Ocupada = crEnumOcupacaoVaga.crVagaOcupada, vbChecked, vbUnchecked)
                 txeDataOcupacao.Text = Format6(dtDataOcup, "dd/mm/yyyy")
             End If
@@ -1429,9 +1444,10 @@ sBuscaQuadro_Erro:
             With oOcpVag
                 .CodEmpresa = CR77LibLogin.HSIS.CodEmpresa
                 .NroVaga = lNroVaga
-                .Competencia = If(lCompetOcup = 0, CInt(Format6(Today, "yyyymm")), lCompetOcup)
-                .CodPessoa = lCodPessoa
                 .DataOcupacao = fDataTela(txeDataOcupacao)
+                ' A first occupation counts from the month of its date (today when none is typed).
+                .Competencia = If(lCompetOcup = 0, CInt(Format6(If(.DataOcupacao = "", Today, CDate(.DataOcupacao)), "yyyymm")), lCompetOcup)
+                .CodPessoa = lCodPessoa
                 .Salva(If(.BuscaChave(), 0, 1))
                 If .Retorno <> 0 Then Exit Function
             End With

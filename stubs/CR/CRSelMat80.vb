@@ -94,6 +94,19 @@ Namespace CRSelMat80
             RaiseEvent Resposta(False)
         End Sub
 
+        ''' <summary>Shows the person pCodPessoa as the choice and raises Resposta(True); 0 clears (CR_Reset).</summary>
+        Public Sub CR_SetPessoa(ByVal pCodPessoa As Integer)
+            If pCodPessoa = 0 Then CR_Reset() : Exit Sub
+            Dim linha As String() = {CStr(pCodPessoa), "", "", ""}
+            Dim rs As ADODB.Recordset = CRPLst80.BancoControles.Consulta(Conexao, "SELECT mteNroMatrExterno, mteNomeExtenso FROM MATRICULA_EXTERNA WHERE mteCodPessoa=?", pCodPessoa)
+            If Not rs.EOF Then
+                linha(2) = CRPLst80.BancoControles.Texto(rs.Fields("mteNroMatrExterno").Value)
+                linha(3) = CRPLst80.BancoControles.Texto(rs.Fields("mteNomeExtenso").Value)
+            End If
+            rs.Close()
+            Escolhe(linha)
+        End Sub
+
         Friend Sub AplicaConfiguracao()
             cmdBusca.Enabled = Not mBloqueado AndAlso PermiteSelecao
         End Sub

@@ -157,9 +157,10 @@ Public Class TelasVagasTests
                         "DELETE FROM PESSOA_FIS_FUNC WHERE pffCodPessoa=940402")
         Pessoa("T4A", 940402, 5001, "ANA OCUPANTE", "2020-01-01")
         TestSession.Sql("INSERT INTO CES_QL_VAGA (CodEmpresa, NroVaga, CodEmpLotacao, CodLotacao, TipoPessoa, CodEmpCargo, CodCargo, NroFilial, CompetenciaCriacao, DataCriacao, Desabilitada, CompetDesabilitacao, Situacao, Ocupada, CodAprovador, CodRequisitante) " &
-                        "VALUES ('T4A',1,'T4A','T4L1','T4','T4A','T4C1',1,202401,'2024-01-01',0,0,1,1,0,0)",
+                        "VALUES ('T4A',1,'T4A','T4L1','T4','T4A','T4C1',1,202401,'2024-01-01',0,0,1,1,0,940402)",
                         "INSERT INTO CES_QL_VAGA_OCUPACAO (CodEmpresa, NroVaga, Competencia, CodPessoa, DataOcupacao) VALUES ('T4A',1,202401,940402,'2024-01-01')")
         Dim f As New f77QuadroVagas
+        Dim privAntes As String = D_DES.D_Priv.QuadroVagas
         Try
             ' Opening lists the vacancies with their occupants (J59).
             f.Show(0)
@@ -204,31 +205,56 @@ Public Class TelasVagasTests
             Assert.Equal("2", f.grQdrVag.TextMatrix(2, 4))
             Assert.Equal("", f.grQdrVag.TextMatrix(2, 7))
 
-            ' Edit the new row: the frame shows it, a change is saved.
+            ' Edit the new row: the frame shows it, a change and an occupant typed by matrícula are saved.
             ClicaLinha(f.grQdrVag, 2)
             f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CRTBEdita)
             Assert.True(f.frEdicao.Visible)
             Assert.Equal("Vaga nova", f.txDescricao.Text)
             Assert.Equal(1S, f.chkAprovada.Value)
             f.txObservacao.Text = "Urgente"
+            Dim matricula As TextBox = Achar(Of TextBox)(f.CRMATR1).First()
+            matricula.Text = "5001"
+            GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(matricula, {New KeyEventArgs(Keys.Enter)})
+            f.txeDataOcupacao.Text = "05032024"
             f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CRTBSalva)
             Assert.Empty(TestSession.Mensagens)
             Assert.Equal("Vaga nova|Urgente|1|1|T4L1|T4C1|202403|" & Format(Today, "yyyy-MM-dd"),
                          TestSession.Valor("SELECT CONCAT_WS('|',Descricao1Vaga,Observacao1,Situacao,NroFilial,CodLotacao,CodCargo,CompetenciaCriacao,DataCriacao) AS v FROM CES_QL_VAGA WHERE CodEmpresa='T4A' AND NroVaga=2"))
+            Assert.Equal("2:202403:940402:2024-03-05", TestSession.Valor("SELECT CONCAT_WS(':',NroVaga,Competencia,CodPessoa,DataOcupacao) AS v FROM CES_QL_VAGA_OCUPACAO WHERE CodEmpresa='T4A' AND NroVaga=2"))
 
-            ' Delete it, confirmed.
+            ' Delete it, confirmed: its occupation goes with it.
             TestSession.Resposta = MsgBoxResult.Yes
             ClicaLinha(f.grQdrVag, 2)
             f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBExclui)
             Assert.Single(TestSession.Mensagens)
             Assert.StartsWith("Confirmação|", TestSession.Mensagens(0))
             Assert.Equal(0L, CLng(TestSession.Valor("SELECT COUNT(*) AS v FROM CES_QL_VAGA WHERE CodEmpresa='T4A' AND NroVaga=2")))
+            Assert.Equal(0L, CLng(TestSession.Valor("SELECT COUNT(*) AS v FROM CES_QL_VAGA_OCUPACAO WHERE CodEmpresa='T4A' AND NroVaga=2")))
             Assert.Equal("", f.grQdrVag.TextMatrix(2, 4))
 
             ' Print opens the vacancy report screen (J61).
             f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBImprime)
             Assert.Contains(Application.OpenForms.Cast(Of Form)(), Function(x) TypeOf x Is f77QuadroVagaImp AndAlso x.Visible)
+
+            ' A user who may alter but not include edits vacancy 1: the frame shows its occupant
+            ' and requisitante, and a new occupation date is saved.
+            FechaJanela("f77QuadroVagaImp")
+            VBLibrary.VB6Methods.Unload6(f)
+            HSIS.UsrNivel = 1
+            D_DES.D_Priv.QuadroVagas = "LA"
+            TestSession.Mensagens.Clear()
+            f = New f77QuadroVagas
+            f.Show(0)
+            ClicaLinha(f.grQdrVag, 1)
+            f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CRTBEdita)
+            Assert.Equal({940402, 940402}, {f.CRMATR1.CR_oCodPessoa, f.CRMATR3.CR_oCodPessoa})
+            Assert.Contains("ANA OCUPANTE", Achar(Of Label)(f.CRMATR1).Select(Function(l) l.Text))
+            f.txeDataOcupacao.Text = "15012024"
+            f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CRTBSalva)
+            Assert.Empty(TestSession.Mensagens)
+            Assert.Equal("2024-01-15", Format(TestSession.Valor("SELECT DataOcupacao AS v FROM CES_QL_VAGA_OCUPACAO WHERE CodEmpresa='T4A' AND NroVaga=1"), "yyyy-MM-dd"))
         Finally
+            D_DES.D_Priv.QuadroVagas = privAntes
             FechaJanela("f77QuadroVagaImp")
             VBLibrary.VB6Methods.Unload6(f)
         End Try
