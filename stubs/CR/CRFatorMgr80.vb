@@ -90,7 +90,11 @@ Namespace CRFatorMgr80
                     Return False
                 End If
                 Using f As New JanelaFatores(Me, False)
-                    If f.ShowDialog() <> DialogResult.OK Then Return False
+                    If f.ShowDialog() <> DialogResult.OK Then
+                        ' A cancel leaves nothing picked.
+                        CR_CodFator = "" : CR_DenominacaoFator = "" : CR_OrdemGrau = 0 : CR_NumeroPontos = 0
+                        Return False
+                    End If
                     CR_CodFator = f.Fator(0)
                     CR_DenominacaoFator = f.Fator(1)
                     CR_OrdemGrau = CShort(Val(f.Grau(0)))

@@ -190,11 +190,11 @@ Namespace CRToolBar80
             Return i >= 0 AndAlso mStatus(i) = crEnumTBBotaoStatus.CRTBHabilitado
         End Function
 
-        ''' <summary>Clicks a button from code: raises Clicado at once, as a user click would (only for an enabled button).</summary>
+        ''' <summary>Clicks a button from code: raises Clicado at once, for an enabled or a hidden button (the screens click buttons their bars hide); a disabled one does nothing.</summary>
         Public Sub CR_ClicaBotao(ByVal Botao As crEnumTBBotoes)
             Dim i As Integer = Indice(Botao)
             If i < 0 Then Exit Sub
-            If mStatus(i) <> crEnumTBBotaoStatus.CRTBHabilitado Then Exit Sub
+            If mStatus(i) = crEnumTBBotaoStatus.crDesativado Then Exit Sub
             RaiseEvent Clicado(mBotoes(i))
         End Sub
 

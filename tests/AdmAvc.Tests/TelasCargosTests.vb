@@ -270,10 +270,25 @@ Public Class TelasCargosTests
         TestSession.Abre(EmpCompet)
         CriaCompetencias()
         Dim pe As New f77PerfilEdita
+        Dim t As Timer = Nothing
         Try
             pe.Show(0)
             pe.lblCodGrupoAtv.Caption = "G1"
             pe.lblCodGrupoFator.Caption = "T1GF"
+            ' A factor picked in the manager, then a selection cancelled: nothing stays picked.
+            t = QuandoAbrir("JanelaFatores",
+                Sub(jf)
+                    Dim lvs As List(Of ListView) = Achar(Of ListView)(jf)
+                    lvs.First(Function(l) l.Columns.Count = 2).Items(0).Selected = True
+                    lvs.First(Function(l) l.Columns.Count = 3).Items(0).Selected = True
+                    Clica(jf, "OK")
+                End Sub)
+            pe.cmdPlst.Value = True
+            Assert.Equal("T1F1", pe.txCdFator.Text)
+            t.Dispose()
+            t = QuandoAbrir("JanelaFatores", Sub(jf) Clica(jf, "Cancelar"))
+            pe.cmdPlst.Value = True
+            Assert.Equal("", pe.txCdFator.Text)
             pe.txGrau.Text = "1"
             pe.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CRTBSalva)
             Assert.Single(TestSession.Mensagens)
@@ -281,6 +296,7 @@ Public Class TelasCargosTests
             Assert.False(pe.IsDisposed)
             Assert.Equal(2L, CLng(TestSession.Valor("SELECT COUNT(*) AS v FROM CES_GRUPO_ATIV_COMPET WHERE CodEmpresa='T1A'")))
         Finally
+            If t IsNot Nothing Then t.Dispose()
             Fecha(pe)
             LimpaCompetencias()
         End Try
@@ -430,6 +446,15 @@ Public Class TelasCargosTests
             Assert.Equal(50D, CDec(TestSession.Valor("SELECT PesoFator AS v FROM CES_CARGO_REQUISITO WHERE CodEmpresa='T1B' AND CodCargo='101' AND CodGrupoFator='T1GC' AND CodFator='T1C1' AND NroGrau=2 AND Exigivel=1")))
             Assert.Equal(15, CInt(TestSession.Valor("SELECT Pontuacao AS v FROM CES_CARGO_DESCRICAO WHERE CodEmpresa='T1B' AND CodCargo='101'")))
             Assert.Equal(1, CInt(TestSession.Valor("SELECT Origem AS v FROM CES_HABIL_CARGO WHERE CodEmpresa='T1B' AND CodCargo='101' AND CodHabilConhecimento='T1C1'")))
+
+            ' J23: a double-click on the row opens it for edit; the new weight is saved.
+            ClicaLinha(f.GridEspecificas, 1, True)
+            Assert.True(f.frEdicao.Visible)
+            Assert.Equal("Edição", f.frEdicao.Caption)
+            f.txPeso.Text = "80"
+            f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CRTBSalva)
+            Assert.Empty(TestSession.Mensagens)
+            Assert.Equal(80D, CDec(TestSession.Valor("SELECT PesoFator AS v FROM CES_CARGO_REQUISITO WHERE CodEmpresa='T1B' AND CodCargo='101' AND CodFator='T1C1'")))
         Finally
             If t IsNot Nothing Then t.Dispose()
             Fecha(f)
