@@ -357,7 +357,7 @@ Public Class TelasCargosTests
             Dim detalhe As String = New String("d"c, 250) & "segundo segmento"
             f.txeData.Text = "15032024"
             f.txDescrSum.Text = sumario
-            f.txDescrReq.Text = "Superior completo"
+            f.txDescrReq.Text = "Superior completo (TI\Redes, d'Avila)"
             f.txDescrDet.Text = detalhe
             f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CRTBSalva)
 
@@ -369,7 +369,8 @@ Public Class TelasCargosTests
             Assert.Equal(New Date(2024, 3, 15), CDate(rs.Fields("DataDescricao").Value))
             Assert.Equal(New String("s"c, 250), rs.Fields("DescrSumaria").Value)
             Assert.Equal("fim do sumario", rs.Fields("DescrSumaria2").Value)
-            Assert.Equal("Superior completo", rs.Fields("DescrRequis1").Value)
+            ' Quotes and backslashes are kept as typed.
+            Assert.Equal("Superior completo (TI\Redes, d'Avila)", rs.Fields("DescrRequis1").Value)
             Assert.Equal("0|", rs.Fields("Pontuacao").Value & "|" & rs.Fields("GrupoFatores").Value)
             Assert.Equal(2L, CLng(TestSession.Valor("SELECT COUNT(*) AS v FROM CES_CARGO_DESCR_DET WHERE CodEmpresa='T1B' AND CodCargo='101'")))
             Assert.Equal("segundo segmento", TestSession.Valor("SELECT TextoSegmento AS v FROM CES_CARGO_DESCR_DET WHERE CodEmpresa='T1B' AND CodCargo='101' AND NroSegmento=2"))

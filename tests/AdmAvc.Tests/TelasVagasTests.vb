@@ -102,6 +102,15 @@ Public Class TelasVagasTests
                         "INSERT INTO LOTACAO_RESPONSAVEL (ltrNroFilial, ltrCodLotacao, ltrCodPessoa) VALUES (1,'T4L2',940401)",
                         "INSERT INTO CES_QL_PLANEJADO (Competencia, CodEmpresa, NroFilial, CodEmpresaLotacao, CodLotacao, TipoPessoa, CodEmpresaCargo, CodCargo, Quantidade) VALUES (202403,'T4A',1,'T4A','T4L2','T4','T4A','T4C1',3)",
                         "INSERT INTO CES_QL_EXISTENTE (Competencia, CodEmpresa, NroFilial, CodEmpresaLotacao, CodLotacao, TipoPessoa, CodEmpresaCargo, CodCargo, Quantidade) VALUES (202403,'T4A',1,'T4A','T4L2','T4','T4A','T4C1',2)")
+        ' A second filial, outside the profile of the user, who is restricted to his profiles' branches.
+        TestSession.Sql("INSERT INTO FILIAL (filCodEmpresa, filNroFilial, filNomeFilial, filHabilitado) VALUES ('T4A',2,'Sul T4',0)",
+                        "DELETE FROM SIS_USUARIO_PERFIL WHERE CodUsuario='T4USR'",
+                        "DELETE FROM SIS_PERFIL_FILIAL WHERE CodPerfil='T4PRF'",
+                        "INSERT INTO SIS_USUARIO_PERFIL (CodUsuario, CodPerfil) VALUES ('T4USR','T4PRF')",
+                        "INSERT INTO SIS_PERFIL_FILIAL (CodPerfil, CodEmpresa, NroFilial) VALUES ('T4PRF','T4A',1)")
+        HSIS.UsrNome = "T4USR"
+        HSIS.UsrNivel = 1
+        oModObj.CR_TipoRestricao = 2
         Dim f As New f76Organograma
         Try
             f.Show(0)
@@ -112,6 +121,7 @@ Public Class TelasVagasTests
 
             ' Choosing the filial loads the tree (J57).
             Dim combo As ComboBox = Achar(Of ComboBox)(f.CRFILIAL1).First()
+            Assert.DoesNotContain(combo.Items.Cast(Of Object)(), Function(i) i.ToString().Contains("Sul T4"))
             combo.SelectedIndex = Enumerable.Range(0, combo.Items.Count).First(Function(i) combo.Items(i).ToString() = "Matriz T4")
             Dim raiz As VBLibrary.VB6Node = f.TVOrg.Nodes("Root")
             Dim l1 As VBLibrary.VB6Node = f.TVOrg.Nodes("FT4L1")
@@ -143,6 +153,7 @@ Public Class TelasVagasTests
             Assert.Equal("3", f.lblQLPlanejado.Caption)
             Assert.Empty(TestSession.Mensagens)
         Finally
+            oModObj.CR_TipoRestricao = 0
             VBLibrary.VB6Methods.Unload6(f)
         End Try
     End Sub
