@@ -135,19 +135,6 @@ Public Class MainWindowTests
         Return True
     End Function
 
-    Private Shared Function Achar(Of T As Control)(pai As Control) As List(Of T)
-        Dim lista As New List(Of T)
-        For Each c As Control In pai.Controls
-            If TypeOf c Is T Then lista.Add(CType(c, T))
-            lista.AddRange(Achar(Of T)(c))
-        Next
-        Return lista
-    End Function
-
-    Private Shared Sub Clica(f As Form, texto As String)
-        Achar(Of Button)(f).First(Function(b) b.Text = texto).PerformClick()
-    End Sub
-
     ''' <summary>Clicks the toolbar button with that key.</summary>
     Private Shared Sub Botao(mdi As MDIDesenv, chave As String)
         For i As Integer = 1 To mdi.Toolbar.Buttons.Count

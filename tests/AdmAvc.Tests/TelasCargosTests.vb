@@ -45,37 +45,11 @@ Public Class TelasCargosTests
 
     Private ReadOnly Falhas As New List(Of Exception)
 
-    Private Shared Function Achar(Of T As Control)(pai As Control) As List(Of T)
-        Dim lista As New List(Of T)
-        For Each c As Control In pai.Controls
-            If TypeOf c Is T Then lista.Add(CType(c, T))
-            lista.AddRange(Achar(Of T)(c))
-        Next
-        Return lista
-    End Function
-
-    Private Shared Sub Clica(f As Form, texto As String)
-        Achar(Of Button)(f).First(Function(b) b.Text = texto).PerformClick()
-    End Sub
-
     ''' <summary>Picks the row whose first column is codigo in the pick list window and presses OK.</summary>
     Private Shared Sub EscolheNaLista(f As Form, codigo As String)
         Dim lv As ListView = Achar(Of ListView)(f).First()
         lv.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = codigo).Selected = True
         Clica(f, "OK")
-    End Sub
-
-    ''' <summary>A click on a row of a grid: the current row moves there, then the grid raises Click (or DblClick).</summary>
-    Private Shared Sub ClicaLinha(g As VBLibrary.VB6MSFlexGrid, linha As Integer, Optional duplo As Boolean = False)
-        g.Row = linha
-        g.RowSel = linha
-        Dim nome As String = If(duplo, "OnDoubleClick", "OnClick")
-        GetType(Control).GetMethod(nome, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {EventArgs.Empty})
-    End Sub
-
-    ''' <summary>Enter typed in a text box (its KeyPress with KeyAscii 13).</summary>
-    Private Shared Sub TeclaEnter(caixa As Control)
-        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(caixa, {New KeyPressEventArgs(ChrW(13))})
     End Sub
 
     ''' <summary>The request file the report host of a form wrote at its last Action.</summary>

@@ -30,15 +30,6 @@ Public Class TelasEncargosTests
         t.Start()
     End Sub
 
-    Private Shared Function Achar(Of T As Control)(pai As Control) As List(Of T)
-        Dim lista As New List(Of T)
-        For Each c As Control In pai.Controls
-            If TypeOf c Is T Then lista.Add(CType(c, T))
-            lista.AddRange(Achar(Of T)(c))
-        Next
-        Return lista
-    End Function
-
     ''' <summary>In the open pick list, chooses the row whose first column is codigo and presses OK.</summary>
     Private Shared Sub EscolheNaLista(codigo As String)
         QuandoAbrir("JanelaLista", Sub(j)
@@ -46,13 +37,6 @@ Public Class TelasEncargosTests
                                        lv.Items.Cast(Of ListViewItem)().First(Function(it) it.Text = codigo).Selected = True
                                        Achar(Of Button)(j).First(Function(b) b.Text = "OK").PerformClick()
                                    End Sub)
-    End Sub
-
-    ''' <summary>A mouse click on grid row linha, as the user makes it (the grid raises Click).</summary>
-    Private Shared Sub ClicaLinha(grade As VBLibrary.VB6MSFlexGrid, linha As Integer)
-        grade.Row = linha
-        Dim m As MethodInfo = GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic)
-        m.Invoke(grade, New Object() {EventArgs.Empty})
     End Sub
 
     Private Shared Function Linha(grade As VBLibrary.VB6MSFlexGrid, r As Integer, ParamArray cols() As Integer) As String

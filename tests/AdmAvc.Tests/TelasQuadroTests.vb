@@ -90,20 +90,6 @@ Public Class TelasQuadroTests
         t.Start()
     End Sub
 
-    Private Shared Function Achar(Of T As Control)(pai As Control) As List(Of T)
-        Dim lista As New List(Of T)
-        For Each c As Control In pai.Controls
-            If TypeOf c Is T Then lista.Add(CType(c, T))
-            lista.AddRange(Achar(Of T)(c))
-        Next
-        Return lista
-    End Function
-
-    ''' <summary>Enter typed in a box: the control raises its own KeyPress.</summary>
-    Private Shared Sub Enter(tx As Control)
-        GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(tx, {New KeyPressEventArgs(ChrW(13))})
-    End Sub
-
     Private Shared Function Msg(titulo As String, codigo As Integer) As String
         Return titulo & "|" & CR77Lib.oErr.TextoMensagem(codigo)
     End Function
@@ -145,7 +131,7 @@ Public Class TelasQuadroTests
             Assert.Equal("Vendedor", f.lblCargo.Caption)
             f.txValorCargo.Text = "1000"
             f.txQuantidade.Text = "3"
-            Enter(f.txQuantidade)
+            TeclaEnter(f.txQuantidade)
             Assert.Equal("3.000,00", f.txOrcamento.Text)
             Assert.Equal("1.500,00", f.txEncargos.Text)
             Assert.Equal("4.500,00", f.lblTotal.Caption)
@@ -313,9 +299,8 @@ Public Class TelasQuadroTests
             Assert.Equal({"1-Matriz T3", "     L1-Vendas|14,63", "     L2-Compras|9,52", "TOTAIS|12,90|0,00|0,00|0,00|0,00|0,00|0,00|0,00|0,00|0,00|0,00|0,00"},
                          Linhas(f.grRot).ToArray())
             ' J53: a click on L1's index shows its detail over the grid, on the tab the user is on.
-            f.grRot.Row = 2
             f.grRot.Col = 1
-            GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.grRot, {EventArgs.Empty})
+            ClicaLinha(f.grRot, 2)
             Assert.True(f.frDetalhe.Visible AndAlso f.frDetalhe.Parent.ClientRectangle.Contains(f.frDetalhe.Bounds))
             Assert.Equal("14,63", f.lblIndice.Caption)
             ' J52: the formula changed after a search rebuilds the grid, M=(A+D)/2: 2.5*100/20.5, 0.5*100/10.5.

@@ -31,15 +31,6 @@ Public Class TelasVagasTests
         t.Start()
     End Sub
 
-    Private Shared Function Achar(Of T As Control)(pai As Control) As List(Of T)
-        Dim lista As New List(Of T)
-        For Each c As Control In pai.Controls
-            If TypeOf c Is T Then lista.Add(CType(c, T))
-            lista.AddRange(Achar(Of T)(c))
-        Next
-        Return lista
-    End Function
-
     ''' <summary>Picks the first row of the pick list window that the action opens.</summary>
     Private Shared Sub EscolheNaLista(abre As Action)
         QuandoAbrir("JanelaLista", Sub(j)
@@ -47,12 +38,6 @@ Public Class TelasVagasTests
                                        Achar(Of Button)(j).First(Function(b) b.Text = "OK").PerformClick()
                                    End Sub)
         abre()
-    End Sub
-
-    ''' <summary>A mouse click on a grid row: the row becomes current, then Click.</summary>
-    Private Shared Sub ClicaLinha(grid As VBLibrary.VB6MSFlexGrid, linha As Integer)
-        grid.Row = linha
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {EventArgs.Empty})
     End Sub
 
     Private Shared Sub FechaJanela(titulo As String)
@@ -146,7 +131,7 @@ Public Class TelasVagasTests
             Assert.Equal("", f.lblQLPlanejado.Caption)
 
             ' A click hides the info box; the next lotação shown brings it back.
-            GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.picDados, {EventArgs.Empty})
+            ClicaControle(f.picDados)
             Assert.False(f.picDados.Visible)
             f.TVOrg.SelectedNode = l2
             Assert.True(f.picDados.Visible)

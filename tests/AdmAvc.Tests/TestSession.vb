@@ -52,4 +52,35 @@ Friend Module TestSession
         If rs.EOF Then Return Nothing
         Return rs.Fields("v").Value
     End Function
+
+    ''' <summary>The controls of type T inside pai, at any depth.</summary>
+    Public Function Achar(Of T As Control)(pai As Control) As List(Of T)
+        Dim lista As New List(Of T)
+        For Each c As Control In pai.Controls
+            If TypeOf c Is T Then lista.Add(CType(c, T))
+            lista.AddRange(Achar(Of T)(c))
+        Next
+        Return lista
+    End Function
+
+    ''' <summary>Presses the button captioned texto in the window f.</summary>
+    Public Sub Clica(f As Form, texto As String)
+        Achar(Of Button)(f).First(Function(b) b.Text = texto).PerformClick()
+    End Sub
+
+    ''' <summary>A mouse click (or double-click) on a control: it raises Click (or DblClick).</summary>
+    Public Sub ClicaControle(c As Control, Optional duplo As Boolean = False)
+        GetType(Control).GetMethod(If(duplo, "OnDoubleClick", "OnClick"), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Enter typed in a text box (its KeyPress with KeyAscii 13).</summary>
+    Public Sub TeclaEnter(caixa As Control)
+        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(caixa, {New KeyPressEventArgs(ChrW(13))})
+    End Sub
+
+    ''' <summary>A click on a row of a grid: the current row moves there, then the grid raises Click (or DblClick).</summary>
+    Public Sub ClicaLinha(g As VBLibrary.VB6MSFlexGrid, linha As Integer, Optional duplo As Boolean = False)
+        g.Row = linha
+        ClicaControle(g, duplo)
+    End Sub
 End Module
