@@ -108,22 +108,6 @@ Public Class MainWindowTests
         If Not mdi.IsDisposed Then mdi.Dispose()
     End Sub
 
-    ''' <summary>Runs acao on the first visible window of that type name or caption that opens (modal windows run their own loop, timers keep ticking).</summary>
-    Private Shared Sub QuandoAbrir(nome As String, acao As Action(Of Form))
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms
-                                   If (f.GetType().Name = nome OrElse f.Text = nome) AndAlso f.Visible Then
-                                       t.Stop()
-                                       t.Dispose()
-                                       acao(f)
-                                       Exit For
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-    End Sub
-
     ''' <summary>Lets the message loop run until cond holds (at most segundos).</summary>
     Private Shared Function Espera(cond As Func(Of Boolean), Optional segundos As Integer = 10) As Boolean
         Dim fim As Date = Now.AddSeconds(segundos)

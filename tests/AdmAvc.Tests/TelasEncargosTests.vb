@@ -14,22 +14,6 @@ Public Class TelasEncargosTests
 
     ' ---- helpers ----
 
-    ''' <summary>Runs acao on the first visible window of type (or caption) nome that opens, from a timer (modal loops keep running timers).</summary>
-    Private Shared Sub QuandoAbrir(nome As String, acao As Action(Of Form))
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms
-                                   If (f.GetType().Name = nome OrElse f.Text = nome) AndAlso f.Visible Then
-                                       t.Stop()
-                                       t.Dispose()
-                                       acao(f)
-                                       Exit For
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-    End Sub
-
     ''' <summary>In the open pick list, chooses the row whose first column is codigo and presses OK.</summary>
     Private Shared Sub EscolheNaLista(codigo As String)
         QuandoAbrir("JanelaLista", Sub(j)

@@ -74,22 +74,6 @@ Public Class TelasQuadroTests
         Return lista
     End Function
 
-    ''' <summary>Runs acao on the first visible window of the type (or caption) that opens, from a timer (the modal loop keeps running timers).</summary>
-    Private Shared Sub QuandoAbrir(nomeTipo As String, acao As Action(Of Form))
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms
-                                   If (f.GetType().Name = nomeTipo OrElse f.Text = nomeTipo) AndAlso f.Visible Then
-                                       t.Stop()
-                                       t.Dispose()
-                                       acao(f)
-                                       Exit For
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-    End Sub
-
     Private Shared Function Msg(titulo As String, codigo As Integer) As String
         Return titulo & "|" & CR77Lib.oErr.TextoMensagem(codigo)
     End Function

@@ -15,22 +15,6 @@ Public Class TelasVagasTests
 
     ' ---- helpers ----
 
-    ''' <summary>Runs acao on the first visible window of type (or caption) nomeTipo that opens, from a timer (a modal loop keeps timers running).</summary>
-    Private Shared Sub QuandoAbrir(nomeTipo As String, acao As Action(Of Form))
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms
-                                   If (f.GetType().Name = nomeTipo OrElse f.Text = nomeTipo) AndAlso f.Visible Then
-                                       t.Stop()
-                                       t.Dispose()
-                                       acao(f)
-                                       Exit For
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-    End Sub
-
     ''' <summary>Picks the first row of the pick list window that the action opens.</summary>
     Private Shared Sub EscolheNaLista(abre As Action)
         QuandoAbrir("JanelaLista", Sub(j)

@@ -53,6 +53,22 @@ Friend Module TestSession
         Return rs.Fields("v").Value
     End Function
 
+    ''' <summary>Runs acao on the first visible window of type (or caption) nome that opens, from a timer (a modal loop keeps timers running).</summary>
+    Public Sub QuandoAbrir(nome As String, acao As Action(Of Form))
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms
+                                   If (f.GetType().Name = nome OrElse f.Text = nome) AndAlso f.Visible Then
+                                       t.Stop()
+                                       t.Dispose()
+                                       acao(f)
+                                       Exit For
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
     ''' <summary>The controls of type T inside pai, at any depth.</summary>
     Public Function Achar(Of T As Control)(pai As Control) As List(Of T)
         Dim lista As New List(Of T)
