@@ -52,6 +52,14 @@ Public Class TelasCargosTests
         Clica(f, "OK")
     End Sub
 
+    ''' <summary>Picks the factor fator and the grade row grau in the factor manager's window and presses OK.</summary>
+    Private Shared Sub EscolheFatorEGrau(jf As Form, fator As String, grau As Integer)
+        Dim lvs As List(Of ListView) = Achar(Of ListView)(jf)
+        lvs.First(Function(l) l.Columns.Count = 2).Items.Cast(Of ListViewItem)().First(Function(i) i.Text = fator).Selected = True
+        lvs.First(Function(l) l.Columns.Count = 3).Items(grau).Selected = True
+        Clica(jf, "OK")
+    End Sub
+
     ''' <summary>The request file the report host of a form wrote at its last Action.</summary>
     Private Shared Function PedidoRelatorio(f As Form) As String
         Dim campo As FieldInfo = f.GetType().GetField("Report1", BindingFlags.NonPublic Or BindingFlags.Instance)
@@ -208,14 +216,7 @@ Public Class TelasCargosTests
                     ' The group and competency group come filled in from the calling screen.
                     vistos.Add(pe.lblCodGrupoAtv.Caption & "|" & pe.lblGrupoAtv.Caption & "|" & pe.lblCodGrupoFator.Caption & "|" & pe.lblGrupofator.Caption)
                     ' Factor and grade come from the factor manager: T1F3, grade 2.
-                    t2 = QuandoAbrir("JanelaFatores",
-                        Sub(jf)
-                            Dim lvs As List(Of ListView) = Achar(Of ListView)(jf)
-                            Dim fatores As ListView = lvs.First(Function(l) l.Columns.Count = 2)
-                            fatores.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "T1F3").Selected = True
-                            lvs.First(Function(l) l.Columns.Count = 3).Items(1).Selected = True
-                            Clica(jf, "OK")
-                        End Sub)
+                    t2 = QuandoAbrir("JanelaFatores", Sub(jf) EscolheFatorEGrau(jf, "T1F3", 1))
                     pe.cmdPlst.Value = True
                     vistos.Add(pe.txCdFator.Text & "|" & pe.lblFator.Caption & "|" & pe.txGrau.Text)
                     pe.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CRTBSalva)
@@ -250,13 +251,7 @@ Public Class TelasCargosTests
             pe.lblCodGrupoAtv.Caption = "G1"
             pe.lblCodGrupoFator.Caption = "T1GF"
             ' A factor picked in the manager, then a selection cancelled: nothing stays picked.
-            t = QuandoAbrir("JanelaFatores",
-                Sub(jf)
-                    Dim lvs As List(Of ListView) = Achar(Of ListView)(jf)
-                    lvs.First(Function(l) l.Columns.Count = 2).Items(0).Selected = True
-                    lvs.First(Function(l) l.Columns.Count = 3).Items(0).Selected = True
-                    Clica(jf, "OK")
-                End Sub)
+            t = QuandoAbrir("JanelaFatores", Sub(jf) EscolheFatorEGrau(jf, "T1F1", 0))
             pe.cmdPlst.Value = True
             Assert.Equal("T1F1", pe.txCdFator.Text)
             t.Dispose()
@@ -399,13 +394,7 @@ Public Class TelasCargosTests
 
             f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBInclui)
             Assert.True(f.frEdicao.Visible)
-            t = QuandoAbrir("JanelaFatores",
-                Sub(jf)
-                    Dim lvs As List(Of ListView) = Achar(Of ListView)(jf)
-                    lvs.First(Function(l) l.Columns.Count = 2).Items(0).Selected = True
-                    lvs.First(Function(l) l.Columns.Count = 3).Items(1).Selected = True
-                    Clica(jf, "OK")
-                End Sub)
+            t = QuandoAbrir("JanelaFatores", Sub(jf) EscolheFatorEGrau(jf, "T1C1", 1))
             f.cmdBuscaFator.Value = True
             Assert.Empty(Falhas)
             Assert.Equal({"T1C1", "Raciocinio", "2", "30"}, {f.txFator.Text, f.txDescFator.Text, f.txNroGrau.Text, f.txPontosGrau.Text})
