@@ -439,6 +439,8 @@ L6:
                     liModoEdicao = 1
                     ' Nothing of the previous job's factors carries over to this one.
                     sGrupoFatores = ""
+                    txCodGrupoFatores.Text = ""
+                    lblGrupoFatores.Caption = ""
                     TxPontosEsp.Text = ""
                     TxPontosEssen.Text = ""
                     SSTab1.TabEnabled(1) = False

@@ -1011,6 +1011,7 @@ sBuscaQuadro_Erro:
 
         txDataAprovacao.Text = ""
         chkAprovada.Value = vbUnchecked
+        chkReprovada.Value = vbUnchecked
 
         chkDesabilitada.Value = vbUnchecked
 
@@ -1269,7 +1270,8 @@ sBuscaQuadro_Erro:
     Private Sub grQdrVag_Click()
         ' Keeps the keys of the clicked row (hidden columns 12 to 16) for Consultar and Excluir.
         With grQdrVag
-            If .Row < 1 Then Exit Sub
+            ' The vacancy being edited stays the one the frame saves.
+            If .Row < 1 Or frEdicao.Visible Then Exit Sub
             lNroVaga = Val(.TextMatrix(.Row, 12))
             lCodPessoa = Val(.TextMatrix(.Row, 13))
             lCodPessoaAnt = lCodPessoa
@@ -1277,7 +1279,7 @@ sBuscaQuadro_Erro:
             dtDataOcup = .TextMatrix(.Row, 15)
             lCodRequisitante = Val(.TextMatrix(.Row, 16))
         End With
-        If Not frEdicao.Visible Then CRTBAR1.CR_SetBarra(If(lNroVaga = 0, "1222201", "1112201"))
+        CRTBAR1.CR_SetBarra(If(lNroVaga = 0, "1222201", "1112201"))
     End Sub
 
     Private Sub CRTBAR1_Clicado(ByVal Button As VBLibrary.VB6Button)
@@ -1406,6 +1408,7 @@ sBuscaQuadro_Erro:
         Dim sDescr As String = txDescricao.Text
         Dim sObs As String = txObservacao.Text
         With oQdrVag
+            .DataCriacao = fDataTela(txeDataCriacao)
             If iModoEdicao = 1 Then
                 .NroFilial = iNroFilial
                 .CodEmpLotacao = CR77Lib.P_EmpLotac
@@ -1413,11 +1416,11 @@ sBuscaQuadro_Erro:
                 .TipoPessoa = sTpPessoa
                 .CodEmpCargo = CR77Lib.P_EmpCargo
                 .CodCargo = sCodCargo
-                .CompetenciaCriacao = lCompetOcup
+                ' With no competência in the filter it counts from the month of its creation date.
+                .CompetenciaCriacao = If(lCompetOcup = 0, CInt(Format6(If(.DataCriacao = "", Today, CDate(.DataCriacao)), "yyyymm")), lCompetOcup)
             End If
             .CodEmpresa = CR77LibLogin.HSIS.CodEmpresa
             .NroVaga = lNroVaga
-            .DataCriacao = fDataTela(txeDataCriacao)
             .Descricao1Vaga = Mid(sDescr, 1, 245) : .Descricao2Vaga = Mid(sDescr, 246, 245)
             .Descricao3Vaga = Mid(sDescr, 491, 245) : .Descricao4Vaga = Mid(sDescr, 736, 245)
             .Observacao1 = Mid(sObs, 1, 245) : .Observacao2 = Mid(sObs, 246, 245)
@@ -1445,8 +1448,9 @@ sBuscaQuadro_Erro:
                 .CodEmpresa = CR77LibLogin.HSIS.CodEmpresa
                 .NroVaga = lNroVaga
                 .DataOcupacao = fDataTela(txeDataOcupacao)
-                ' A first occupation counts from the month of its date (today when none is typed).
-                .Competencia = If(lCompetOcup = 0, CInt(Format6(If(.DataOcupacao = "", Today, CDate(.DataOcupacao)), "yyyymm")), lCompetOcup)
+                ' The row's competência is its occupant's; a first or new occupant counts from the month of
+                ' its date (today when none is typed).
+                .Competencia = If(lCompetOcup = 0 Or lCodPessoa <> lCodPessoaAnt, CInt(Format6(If(.DataOcupacao = "", Today, CDate(.DataOcupacao)), "yyyymm")), lCompetOcup)
                 .CodPessoa = lCodPessoa
                 .Salva(If(.BuscaChave(), 0, 1))
                 If .Retorno <> 0 Then Exit Function

@@ -17,6 +17,7 @@ Namespace VBLibrary
         Public Function Format6(expression As Object, Optional style As String = "", Optional dayOfWeek As Integer = 0, Optional weekOfYear As Integer = 0) As String
             If expression Is Nothing OrElse TypeOf expression Is DBNull Then Return ""
             If String.IsNullOrEmpty(style) Then Return CStr(expression)
+            If style.Contains("@"c) Then Return FormatCharacters(CStr(expression), style)
             Dim culture = CultureInfo.CurrentCulture
 
             If TypeOf expression Is Date OrElse (TypeOf expression Is String AndAlso LooksLikeDateFormat(style) AndAlso Information.IsDate(expression)) Then
@@ -37,6 +38,38 @@ Namespace VBLibrary
                 Return CDbl(expression).ToString(style, culture)
             End Try
             Return number.ToString(style, culture)
+        End Function
+
+        ''' <summary>
+        ''' VB6 Format with @ placeholders: the characters fill them from the right (a space where none is
+        ''' left, characters beyond them in front); \ shows the next character as it is.
+        ''' </summary>
+        Private Function FormatCharacters(text As String, style As String) As String
+            ' The style in order: Nothing for a placeholder, else the literal.
+            Dim parts As New List(Of String)
+            Dim i As Integer = 0
+            Do While i < style.Length
+                If style(i) = "\"c AndAlso i + 1 < style.Length Then
+                    i += 1
+                    parts.Add(style(i))
+                Else
+                    parts.Add(If(style(i) = "@"c, Nothing, style(i).ToString()))
+                End If
+                i += 1
+            Loop
+            Dim result As String = ""
+            Dim pos As Integer = text.Length
+            For k As Integer = parts.Count - 1 To 0 Step -1
+                If parts(k) IsNot Nothing Then
+                    result = parts(k) & result
+                ElseIf pos > 0 Then
+                    pos -= 1
+                    result = text(pos) & result
+                Else
+                    result = " " & result
+                End If
+            Next
+            Return text.Substring(0, pos) & result
         End Function
 
         Private Function LooksLikeDateFormat(style As String) As Boolean

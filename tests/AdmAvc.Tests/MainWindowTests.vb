@@ -141,6 +141,14 @@ Public Class MainWindowTests
         Throw New ArgumentException("no company " & codigo)
     End Sub
 
+    ''' <summary>The user's pick: opens the company list and releases the mouse on "code - name" in Mono's list.</summary>
+    Private Shared Sub EscolheNaLista(mdi As MDIDesenv, codigo As String)
+        Dim i As Integer = Enumerable.Range(0, mdi.cbEmpresa.ListCount).First(Function(k) mdi.cbEmpresa.List(k).StartsWith(codigo & " - "))
+        mdi.cbEmpresa.DroppedDown = True
+        Dim lista = GetType(ComboBox).GetField("listbox_ctrl", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(mdi.cbEmpresa)
+        GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lista, {New MouseEventArgs(MouseButtons.Left, 1, 5, i * mdi.cbEmpresa.ItemHeight + mdi.cbEmpresa.ItemHeight \ 2, 0)})
+    End Sub
+
     Private Shared Function Auditoria(texto As String) As Integer
         Return CInt(TestSession.Valor("SELECT COUNT(*) AS v FROM CR_AUDITORIA WHERE CodEmpresa IN ('T5A','T5B') AND Texto = '" & texto & "'"))
     End Function
@@ -188,10 +196,12 @@ Public Class MainWindowTests
     <Fact>
     Public Sub J2_Selecao_de_empresa()
         Sessao()
-        Dim inicio As String = "", depois As String = "", recusa As String = "", fecha As String = ""
+        Dim inicio As String = "", depois As String = "", recusa As String = "", fecha As String = "", repete As String = ""
         NaJanela(Sub(mdi)
+                     Dim cliques As Integer = 0
+                     AddHandler mdi.cbEmpresa.Click, Sub() cliques += 1
                      inicio = mdi.picSelEmp.Visible & "|" & mdi.mnuCadastros.Enabled & "|" & mdi.stBar.Panels(3).Text
-                     EscolheEmpresa(mdi, "T5B")
+                     EscolheNaLista(mdi, "T5B")
                      depois = HSIS.CodEmpresa & "|" & HSIS.NomeEmpresa & "|" & P_EmpCargo & "|" & P_EmpLotac & "|" & mdi.stBar.Panels(2).Text & "|" &
                               mdi.picSelEmp.Visible & "|" & mdi.mnuCadastros.Enabled & "|" & mdi.Toolbar.Buttons("DESCRICAO").Enabled
 
@@ -208,11 +218,17 @@ Public Class MainWindowTests
                      fecha = mdi.picSelEmp.Visible & "|" & mdi.mnuCadastros.Enabled
                      mdi.cmdFecha.Value = True
                      fecha &= "|" & mdi.picSelEmp.Visible & "|" & mdi.Toolbar.Buttons("EMPRESA").Enabled & "|" & mdi.mnuCadastros.Enabled & "|" & mdi.Toolbar.Buttons("DESCRICAO").Enabled
+
+                     ' Picking the company already selected loads it again: the menus come back.
+                     mdi.mnuArqOpc(0).PerformClick()
+                     EscolheNaLista(mdi, "T5B")
+                     repete = cliques & "|" & mdi.picSelEmp.Visible & "|" & mdi.mnuCadastros.Enabled & "|" & mdi.Toolbar.Buttons("DESCRICAO").Enabled & "|" & HSIS.CodEmpresa
                  End Sub)
         Assert.Equal("True|False|ATIVO", inicio)
         Assert.Equal("T5B|Empresa T5B|T5B|T5A|T5B-Empresa T5B|False|True|True", depois)
         Assert.Equal("Seleção|Favor fechar quaisquer telas abertas, antes de alterar a seleção de Empresa.|False|T5B", recusa)
         Assert.Equal("True|False|False|True|False|False", fecha)
+        Assert.Equal("2|False|True|True|T5B", repete)
     End Sub
 
     ' ---- J3 change password ----

@@ -301,24 +301,33 @@ Public Class TelasCargosTests
         CriaCargos()
         Dim f As f77CargoDescricaoNovo = Nothing
         Dim t As Timer = Nothing
+        ' The CBO label takes the global CBO format.
+        TestSession.Sql("DELETE FROM CR_MASCARA_EDICAO WHERE NroMascara=11",
+                        "INSERT INTO CR_MASCARA_EDICAO VALUES (11,'global','####-##','@@@@\-@@')")
         Try
             f = New f77CargoDescricaoNovo
             f.Show(0)
-            ' Another job, described with its factors, is shown first.
+            ' Another job, described with its factors, is shown first; a requirement's frame takes its group.
             TestSession.Sql("INSERT INTO CES_CARGO_DESCRICAO (CodEmpresa, CodCargo, DataDescricao, DescrSumaria, Pontuacao, GrupoFatores) VALUES ('T1B','102','2024-01-10','Auxilia',22,'T1GX')")
             f.txCodigo.Text = "102"
             TeclaEnter(f.txCodigo)
             Assert.Equal("22", f.TxPontosEsp.Text)
+            f.SSTab1.Tab = 2
+            f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBInclui)
+            Assert.Equal("T1GX", f.txCodGrupoFatores.Text)
+            f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CRTBCancela)
+            f.SSTab1.Tab = 0
             ' J20: the job comes from the pick list.
             t = QuandoAbrir("JanelaLista", Sub(j) EscolheNaLista(j, "101"))
             f.cmdPList(0).Value = True
             Assert.Empty(Falhas)
             Assert.Equal("101", f.txCodigo.Text)
             Assert.Equal("Analista de Testes", f.lblCargo.Caption)
-            Assert.Equal("252105", f.lblCBO.Caption)
+            Assert.Equal("2521-05", f.lblCBO.Caption)
             Assert.Equal("A", f.lblClasse.Caption)
             Assert.Equal("G1-Operacional", f.lblGrupo.Caption)
             Assert.Equal("", f.txDescrSum.Text)
+            Assert.Equal("|", f.txCodGrupoFatores.Text & "|" & f.lblGrupoFatores.Caption)
             Assert.False(f.SSTab1.TabEnabled(1))
 
             ' J21: a new description; the summary spans three 250-character pieces, the detail two segments.
@@ -347,6 +356,7 @@ Public Class TelasCargosTests
             If t IsNot Nothing Then t.Dispose()
             Fecha(f)
             LimpaCargos()
+            TestSession.Sql("DELETE FROM CR_MASCARA_EDICAO WHERE NroMascara=11")
         End Try
     End Sub
 

@@ -133,11 +133,12 @@ Public Class TelasVagasTests
     Public Sub QuadroVagas_lista_inclui_edita_exclui_e_abre_a_impressao()
         TestSession.Abre("T4A")
         Empresa("T4A")
-        TestSession.Sql("DELETE FROM MATRICULA_EXTERNA WHERE mteCodPessoa=940402",
-                        "DELETE FROM PESSOA_FIS_FUNC WHERE pffCodPessoa=940402")
+        TestSession.Sql("DELETE FROM MATRICULA_EXTERNA WHERE mteCodPessoa IN (940402,940403)",
+                        "DELETE FROM PESSOA_FIS_FUNC WHERE pffCodPessoa IN (940402,940403)")
         Pessoa("T4A", 940402, 5001, "ANA OCUPANTE", "2020-01-01")
+        Pessoa("T4A", 940403, 5002, "BETO SUCESSOR", "2020-01-01")
         TestSession.Sql("INSERT INTO CES_QL_VAGA (CodEmpresa, NroVaga, CodEmpLotacao, CodLotacao, TipoPessoa, CodEmpCargo, CodCargo, NroFilial, CompetenciaCriacao, DataCriacao, Desabilitada, CompetDesabilitacao, Situacao, Ocupada, CodAprovador, CodRequisitante) " &
-                        "VALUES ('T4A',1,'T4A','T4L1','T4','T4A','T4C1',1,202401,'2024-01-01',0,0,1,1,0,940402)",
+                        "VALUES ('T4A',1,'T4A','T4L1','T4','T4A','T4C1',1,202401,'2024-01-01',0,0,2,1,0,940402)",
                         "INSERT INTO CES_QL_VAGA_OCUPACAO (CodEmpresa, NroVaga, Competencia, CodPessoa, DataOcupacao) VALUES ('T4A',1,202401,940402,'2024-01-01')")
         Dim f As New f77QuadroVagas
         Dim privAntes As String = D_DES.D_Priv.QuadroVagas
@@ -151,7 +152,7 @@ Public Class TelasVagasTests
                 Assert.Equal("T4C1-Analista", .TextMatrix(1, 3))
                 Assert.Equal("1", .TextMatrix(1, 4))
                 Assert.Equal("S", .TextMatrix(1, 5))
-                Assert.Equal("S", .TextMatrix(1, 6))
+                Assert.Equal("N", .TextMatrix(1, 6))
                 Assert.Equal("5001-ANA OCUPANTE", .TextMatrix(1, 7))          ' "Exibe Somente Ocupante Atual" starts checked
                 Assert.Equal("", .TextMatrix(2, 4))
             End With
@@ -170,11 +171,17 @@ Public Class TelasVagasTests
             f.txeCompet.Text = "202403"
             f.cmdBusca.Value = True
             Assert.Equal("1", f.grQdrVag.TextMatrix(1, 4))
+            ' The rejected vacancy 1 is viewed and left.
+            ClicaLinha(f.grQdrVag, 1)
+            f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CRTBEdita)
+            Assert.Equal(1S, f.chkReprovada.Value)
+            f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CRTBCancela)
 
             ' Include (J60): a new number, the filters' position, saved approved.
             f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBInclui)
             Assert.True(f.frEdicao.Visible)
             Assert.Equal("2", f.txNroVaga.Text)
+            Assert.Equal(0S, f.chkReprovada.Value)
             f.txDescricao.Text = "Vaga nova"
             f.chkAprovada.Value = 1
             f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CRTBSalva)
@@ -196,6 +203,8 @@ Public Class TelasVagasTests
             matricula.Text = "5001"
             GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(matricula, {New KeyEventArgs(Keys.Enter)})
             f.txeDataOcupacao.Text = "05032024"
+            ' A click on another row while the frame is open leaves the vacancy being edited.
+            ClicaLinha(f.grQdrVag, 1)
             f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CRTBSalva)
             Assert.Empty(TestSession.Mensagens)
             Assert.Equal("Vaga nova|Urgente|1|1|T4L1|T4C1|202403|" & Format(Today, "yyyy-MM-dd"),
@@ -211,6 +220,13 @@ Public Class TelasVagasTests
             Assert.Equal(0L, CLng(TestSession.Valor("SELECT COUNT(*) AS v FROM CES_QL_VAGA WHERE CodEmpresa='T4A' AND NroVaga=2")))
             Assert.Equal(0L, CLng(TestSession.Valor("SELECT COUNT(*) AS v FROM CES_QL_VAGA_OCUPACAO WHERE CodEmpresa='T4A' AND NroVaga=2")))
             Assert.Equal("", f.grQdrVag.TextMatrix(2, 4))
+
+            ' With no competência in the filter a new vacancy counts from the month it is created.
+            f.txeCompet.Text = ""
+            f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBInclui)
+            f.txDescricao.Text = "Vaga sem competência"
+            f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CRTBSalva)
+            Assert.Equal(Format(Today, "yyyyMM"), TestSession.Valor("SELECT CompetenciaCriacao AS v FROM CES_QL_VAGA WHERE CodEmpresa='T4A' AND NroVaga=" & f.txNroVaga.Text).ToString())
 
             ' Print opens the vacancy report screen (J61).
             f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBImprime)
@@ -233,6 +249,17 @@ Public Class TelasVagasTests
             f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CRTBSalva)
             Assert.Empty(TestSession.Mensagens)
             Assert.Equal("2024-01-15", Format(TestSession.Valor("SELECT DataOcupacao AS v FROM CES_QL_VAGA_OCUPACAO WHERE CodEmpresa='T4A' AND NroVaga=1"), "yyyy-MM-dd"))
+
+            ' A new occupant counts from the month of its own date; the previous one keeps its competência.
+            ClicaLinha(f.grQdrVag, 1)
+            f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CRTBEdita)
+            matricula = Achar(Of TextBox)(f.CRMATR1).First()
+            matricula.Text = "5002"
+            GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(matricula, {New KeyEventArgs(Keys.Enter)})
+            f.txeDataOcupacao.Text = "01032024"
+            f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CRTBSalva)
+            Assert.Empty(TestSession.Mensagens)
+            Assert.Equal("202401:940402;202403:940403", TestSession.Valor("SELECT GROUP_CONCAT(CONCAT(Competencia,':',CodPessoa) ORDER BY Competencia SEPARATOR ';') AS v FROM CES_QL_VAGA_OCUPACAO WHERE CodEmpresa='T4A' AND NroVaga=1"))
         Finally
             D_DES.D_Priv.QuadroVagas = privAntes
             FechaJanela("f77QuadroVagaImp")
