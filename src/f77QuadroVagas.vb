@@ -1417,7 +1417,7 @@ sBuscaQuadro_Erro:
                 .CodEmpCargo = CR77Lib.P_EmpCargo
                 .CodCargo = sCodCargo
                 ' With no competência in the filter it counts from the month of its creation date.
-                .CompetenciaCriacao = If(lCompetOcup = 0, CInt(Format6(If(.DataCriacao = "", Today, CDate(.DataCriacao)), "yyyymm")), lCompetOcup)
+                .CompetenciaCriacao = If(lCompetOcup = 0, fCompetData(.DataCriacao), lCompetOcup)
             End If
             .CodEmpresa = CR77LibLogin.HSIS.CodEmpresa
             .NroVaga = lNroVaga
@@ -1450,7 +1450,7 @@ sBuscaQuadro_Erro:
                 .DataOcupacao = fDataTela(txeDataOcupacao)
                 ' The row's competência is its occupant's; a first or new occupant counts from the month of
                 ' its date (today when none is typed).
-                .Competencia = If(lCompetOcup = 0 Or lCodPessoa <> lCodPessoaAnt, CInt(Format6(If(.DataOcupacao = "", Today, CDate(.DataOcupacao)), "yyyymm")), lCompetOcup)
+                .Competencia = If(lCompetOcup = 0 Or lCodPessoa <> lCodPessoaAnt, fCompetData(.DataOcupacao), lCompetOcup)
                 .CodPessoa = lCodPessoa
                 .Salva(If(.BuscaChave(), 0, 1))
                 If .Retorno <> 0 Then Exit Function
@@ -1464,6 +1464,13 @@ sBuscaQuadro_Erro:
     ''' </summary>
     Private Function fDataTela(ByVal tx As VBLibrary.VB6MaskEdBox) As String
         fDataTela = If(CRBiblioteca.GetTextBoxValue(tx) = "", "", tx.FormattedText)
+    End Function
+
+    ''' <summary>
+    ''' The competência (yyyymm) of a date from fDataTela; today's when none is typed.
+    ''' </summary>
+    Private Function fCompetData(ByVal sData As String) As Integer
+        fCompetData = CInt(Format6(If(sData = "", Today, CDate(sData)), "yyyymm"))
     End Function
 
 End Class

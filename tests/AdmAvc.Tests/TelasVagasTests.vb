@@ -59,6 +59,13 @@ Public Class TelasVagasTests
                         "INSERT INTO PESSOA_FIS_FUNC (pffCodPessoa, pffCodCargo, pffDtRescisao) VALUES (" & cod & ",'T4C1'," & rescisao & ")")
     End Sub
 
+    ''' <summary>The occupant's matrícula typed in the vacancy's selector, then Enter.</summary>
+    Private Shared Sub DigitaOcupante(f As f77QuadroVagas, matricula As String)
+        Dim caixa As TextBox = Achar(Of TextBox)(f.CRMATR1).First()
+        caixa.Text = matricula
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(caixa, {New KeyEventArgs(Keys.Enter)})
+    End Sub
+
     ' ---- f76Organograma ----
 
     <Fact>
@@ -199,9 +206,7 @@ Public Class TelasVagasTests
             Assert.Equal("Vaga nova", f.txDescricao.Text)
             Assert.Equal(1S, f.chkAprovada.Value)
             f.txObservacao.Text = "Urgente"
-            Dim matricula As TextBox = Achar(Of TextBox)(f.CRMATR1).First()
-            matricula.Text = "5001"
-            GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(matricula, {New KeyEventArgs(Keys.Enter)})
+            DigitaOcupante(f, "5001")
             f.txeDataOcupacao.Text = "05032024"
             ' A click on another row while the frame is open leaves the vacancy being edited.
             ClicaLinha(f.grQdrVag, 1)
@@ -253,9 +258,7 @@ Public Class TelasVagasTests
             ' A new occupant counts from the month of its own date; the previous one keeps its competência.
             ClicaLinha(f.grQdrVag, 1)
             f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CRTBEdita)
-            matricula = Achar(Of TextBox)(f.CRMATR1).First()
-            matricula.Text = "5002"
-            GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(matricula, {New KeyEventArgs(Keys.Enter)})
+            DigitaOcupante(f, "5002")
             f.txeDataOcupacao.Text = "01032024"
             f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CRTBSalva)
             Assert.Empty(TestSession.Mensagens)
