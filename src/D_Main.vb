@@ -27,6 +27,7 @@ Module D_Main
         End If
 
         If Not IsNothing(arrCmd) AndAlso UBound(arrCmd) > 0 Then
+            If UBound(arrCmd) < 4 Then ReDim Preserve arrCmd(4)
             HConexLoginAtivo.FonteDados = If(arrCmd(1) Is Nothing, "", arrCmd(1))
             HConexLoginAtivo.NroEstacao = "0" & arrCmd(2)
             HConexLoginAtivo.UserID = If(arrCmd(3) Is Nothing, "", arrCmd(3))
