@@ -284,7 +284,7 @@ TrataErro:
 				
 			Case "SALVA"
 				
-				If Not (CR_f76ChecaUsrPriv(D_DES.D_Priv.QLPlanejado, CRSegMgr80.crEnumPrivilegios.PrvIncluir, 0)) Then Exit Sub
+				If Not (CR_f76ChecaUsrPriv(D_DES.D_Priv.QLPlanejado, If(liModoEdicao = 1, CRSegMgr80.crEnumPrivilegios.PrvIncluir, CRSegMgr80.crEnumPrivilegios.crPrivAlteracao), 0)) Then Exit Sub
 				
 				' validações
 				If Trim(txCodigo.Text) = "" Then
@@ -332,7 +332,7 @@ TrataErro:
 						iVarRet = oErr.CR_ExibeErros(CInt(.Retorno), "", 16, "Salva", 1)
 					Else
 						If .Retorno = 0 Then
-							oAudit.CR_Registra("Cadastro de Encargos" & "/" & If(liModoEdicao = 1, "Inclui", "Edita") & "/Código: " & sTpPessoa & "/" & sCodEncargo)
+							oAudit.CR_Registra("Cadastro de Encargos" & "/" & If(liModoEdicao = 1, "Inclui", "Edita") & "/Código: " & sTpPessoa & "/" & txCodigo.Text)
 							CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CRTBCancela)
 							sMostraGrid()
 						End If
@@ -353,6 +353,7 @@ TrataSaida:
 		Exit Sub
 		
 TrataErro: 
+		lfLoading = False
 		iVarRet = oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Operação", 0)
 		
 		
@@ -363,8 +364,8 @@ TrataErro:
 			txCodigo.Text = PL1.Retorno1
 			txDenom.Text = PL1.Retorno2
 			txPercentual.SetFocus()
-			Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
 		End If
+		Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
 		
 	End Sub
 	
