@@ -154,7 +154,8 @@ Public Class Form1
 
         Exit Sub
 
-L4:     oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Operação", 0)
+L4:     Me.Cursor = Cursors.Default
+        oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Operação", 0)
         Exit Sub
 
     End Sub
@@ -404,7 +405,8 @@ L1:     oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Exibição da Tela 
             fGetDescrFator = DenomFator & ""
         End If
 
-L0:     oRSTmp = Nothing
+L0:     If Not oRSTmp Is Nothing AndAlso oRSTmp.State = ADODB.ObjectStateEnum.adStateOpen Then oRSTmp.Close()
+        oRSTmp = Nothing
 
         Exit Function
 

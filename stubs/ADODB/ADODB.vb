@@ -21,6 +21,11 @@ Namespace Global.ADODB
         adOptionUnspecified = -1
     End Enum
 
+    Public Enum ObjectStateEnum
+        adStateClosed = 0
+        adStateOpen = 1
+    End Enum
+
     ''' <summary>A session on the database. Each statement commits by itself.</summary>
     Public Class Connection
         Private mCn As MySqlConnection
@@ -112,6 +117,12 @@ Namespace Global.ADODB
         Public Sub Close()
             mLinhas = Nothing
         End Sub
+
+        Public ReadOnly Property State As Integer
+            Get
+                Return If(mLinhas Is Nothing, ObjectStateEnum.adStateClosed, ObjectStateEnum.adStateOpen)
+            End Get
+        End Property
 
         Public ReadOnly Property Fields As Fields
             Get
