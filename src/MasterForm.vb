@@ -5,7 +5,9 @@ Public Class MasterForm
     Public Sub b(ByVal id As String)
 
         Me.formID = id
-        Me.InitializeComponent()
+        If Me.MasterlblTitulo Is Nothing Then
+            Me.InitializeComponent()
+        End If
 
     End Sub
     Public Sub MasterFormText(ByVal caption As String)
