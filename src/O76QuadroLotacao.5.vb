@@ -83,6 +83,7 @@ Partial Friend Class o76QuadroLotacao
 		
 		'-----------------------------------------------------------------------------------------
 		'1 - Primeiro canaliza os existentes que o usuario alterou, excluiu ou incluiu
+		mRetorno = 2
 		CFSCompet = 0
 		
 		pComando = "SELECT * FROM CES_QL_EXISTENTE"
@@ -92,6 +93,7 @@ Partial Friend Class o76QuadroLotacao
 		With CR77Lib.oSQL
 			
 			If .CR_Traduz(pComando, False) Then
+				If rsExecSQLAux IsNot Nothing AndAlso rsExecSQLAux.State <> ADODB.ObjectStateEnum.adStateClosed Then rsExecSQLAux.Close()
 				rsExecSQLAux = mCnx.Execute(.CR_SQLGerado, , 0)
 			Else
 				Call CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbNewLine & .CR_SQLGerado, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly + MsgBoxStyle.ApplicationModal, "Método: QLE_PreparaQuadro", 0)
@@ -127,6 +129,7 @@ QLE_PreparaQuadro_Begin0:
 		With CR77Lib.oSQL
 			
 			If .CR_Traduz(pComando, False) Then
+				If rsExecSQLAux IsNot Nothing AndAlso rsExecSQLAux.State <> ADODB.ObjectStateEnum.adStateClosed Then rsExecSQLAux.Close()
 				rsExecSQLAux = mCnx.Execute(.CR_SQLGerado, , 0)
 			Else
 				Call CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbNewLine & .CR_SQLGerado, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly + MsgBoxStyle.ApplicationModal, "Método: QLE_PreparaQuadro", 0)
@@ -152,6 +155,7 @@ QLE_PreparaQuadro_Begin1:
 		With CR77Lib.oSQL
 			
 			If .CR_Traduz(pComando, False) Then
+				If rsExecSQLAux IsNot Nothing AndAlso rsExecSQLAux.State <> ADODB.ObjectStateEnum.adStateClosed Then rsExecSQLAux.Close()
 				rsExecSQLAux = mCnx.Execute(.CR_SQLGerado, , 0)
 			Else
 				Call CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbNewLine & .CR_SQLGerado, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly + MsgBoxStyle.ApplicationModal, "Método: QLE_PreparaQuadro", 0)
@@ -171,12 +175,13 @@ QLE_PreparaQuadro_Begin1:
 		' ===================================================================================================================
 		'2b - obtem os encargos associados e grava a tabela temporaria dos Existentes
 		pComando = "SELECT * FROM CES_QL_EXISTENTE_DET_ENC"
-		pComando = pComando & " WHERE Competencia=%" & CStr(pQLPCompet)
+		pComando = pComando & " WHERE Competencia=%" & CStr(mCompetencia)
 		pComando = pComando & " AND CodEmpresa=$[" & mCodEmpresa & "]"
 		
 		With CR77Lib.oSQL
 			
 			If .CR_Traduz(pComando, False) Then
+				If rsExecSQLAux IsNot Nothing AndAlso rsExecSQLAux.State <> ADODB.ObjectStateEnum.adStateClosed Then rsExecSQLAux.Close()
 				rsExecSQLAux = mCnx.Execute(.CR_SQLGerado, , 0)
 			Else
 				Call CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbNewLine & .CR_SQLGerado, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly + MsgBoxStyle.ApplicationModal, "Método: QLE_PreparaQuadro", 0)
@@ -196,13 +201,17 @@ QLE_PreparaQuadro_Begin1:
 		
 QLE_PreparaQuadro_Exit: 
 		
+		If rsExecSQLAux IsNot Nothing AndAlso rsExecSQLAux.State <> ADODB.ObjectStateEnum.adStateClosed Then rsExecSQLAux.Close()
 		rsExecSQLAux = Nothing
+		If rsExecSQLAux1 IsNot Nothing AndAlso rsExecSQLAux1.State <> ADODB.ObjectStateEnum.adStateClosed Then rsExecSQLAux1.Close()
 		rsExecSQLAux1 = Nothing
 		Exit Sub
 		
 QLE_PreparaQuadro_Error: 
 		
 		Call CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly + MsgBoxStyle.ApplicationModal, "Método: QLE_PreparaQuadro", 0)
+		If rsExecSQLAux IsNot Nothing AndAlso rsExecSQLAux.State <> ADODB.ObjectStateEnum.adStateClosed Then rsExecSQLAux.Close()
+		If rsExecSQLAux1 IsNot Nothing AndAlso rsExecSQLAux1.State <> ADODB.ObjectStateEnum.adStateClosed Then rsExecSQLAux1.Close()
 		mRetorno = 2
 		Exit Sub
 		Resume 
@@ -228,6 +237,7 @@ QLE_PreparaQuadro_Continue2:
 			If .CR_Traduz(pComando, False) Then
 				' The lookup uses a separate recordset so the loop cursor in rsExecSQLAux keeps
 				' its position.
+				If rsExecSQLAux1 IsNot Nothing AndAlso rsExecSQLAux1.State <> ADODB.ObjectStateEnum.adStateClosed Then rsExecSQLAux1.Close()
 				rsExecSQLAux1 = mCnx.Execute(.CR_SQLGerado, , 0)
 			Else
 				Call CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbNewLine & .CR_SQLGerado, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly + MsgBoxStyle.ApplicationModal, "Método: QLE_PreparaQuadro", 0)

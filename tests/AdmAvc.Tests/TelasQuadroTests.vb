@@ -205,6 +205,25 @@ Public Class TelasQuadroTests
     End Sub
 
     <Fact>
+    Public Sub QLExistente_com_planejado_anterior_mostra_os_encargos_do_mes()
+        Prepara("T3E")
+        TestSession.Sql("INSERT INTO CES_QL_PLANEJADO VALUES (202402,'T3E',1,'T3E','L1','T3P','T3E','C1',3,6000,3000)",
+                        "INSERT INTO CES_QL_EXISTENTE VALUES (202403,'T3E',1,'T3E','L1','T3P','T3E','C1',2,5000,2500,0,0,0)",
+                        "INSERT INTO CES_QL_EXISTENTE_DET_ENC VALUES (202403,'T3E',1,'T3E','L1','T3P','T3E','C1','INSS',1,150)",
+                        "INSERT INTO CES_QL_EXISTENTE_DET_ENC VALUES (202402,'T3E',1,'T3E','L1','T3P','T3E','C1','INSS',1,99)")
+        Dim f As New f77QLExistente
+        Try
+            f.Show(0)
+            f.txeCompet.Text = "2024/03"
+            Assert.Equal("Planejado 2024/02", f.lblUltPlanejado.Caption)
+            f.cmdBusca.Value = True
+            Assert.Equal(150.0, CDbl(TestSession.Valor("SELECT ValorEncargo AS v FROM CES_QL_TEMPORARIO_DET_ENC WHERE CodEmpresa='T3E' AND Competencia=202403 AND CodEncargo='INSS'")))
+        Finally
+            VBLibrary.VB6Methods.Unload6(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub QLExistente_gerar_por_grupo_de_rubricas_sem_grupo_e_recusado()
         Prepara("T3C")
         FolhaMarco("T3C")
