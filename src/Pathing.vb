@@ -26,8 +26,8 @@ Module Pathing
                 ' buffer, falls through and returns the path unchanged.
                 If error1 = 0 Then
                     Dim dirInfo As New DirectoryInfo(originalPath)
-                    Dim remainingPath As String = Path.GetFullPath(originalPath).Substring(Path.GetPathRoot(originalPath).Length)
-                    Return sb.ToString().Trim() + remainingPath
+                    Dim remainingPath As String = Path.GetFullPath(originalPath).Substring(Path.GetPathRoot(Path.GetFullPath(originalPath)).Length)
+                    Return Path.Combine(sb.ToString().Trim(), remainingPath)
                 End If
             End If
         End If
