@@ -39,7 +39,7 @@ Partial Friend Class f77CargoDescricaoNovo
                 sSetBotoesEdit(True)
             Case "SALVA"
                 'Check access rights of the current user
-                If Not CR_f76ChecaUsrPriv(lsUsrPrivInd, PRIV_INC, 0) Then
+                If Not CR_f76ChecaUsrPriv(lsUsrPrivInd, If(lfModoEdicaoL = 1, PRIV_INC, CRSegMgr80.crEnumPrivilegios.crPrivAlteracao), 0) Then
                     Exit Sub
                 End If
 
@@ -48,7 +48,7 @@ Partial Friend Class f77CargoDescricaoNovo
                 If lfModoEdicaoL = 1 Then
                     If Trim(txCodLotacao.Text) = "" Then
                         oErr.CR_Msg(24, 16, "Crítica")
-                        cmdPList(0).SetFocus()
+                        cmdPList(2).SetFocus()
                         Exit Sub
                     End If
 
@@ -107,22 +107,21 @@ Partial Friend Class f77CargoDescricaoNovo
                             ' The grid is reloaded before the screen so that both show the saved
                             ' record.
                             sMostraTelaL()
+                            ' Edit mode on the toolbar ends only when the save succeeded.
+                            sSetBotoesEdit(False)
 
                     End Select
                 End With
-                ' This runs whatever the save returned, so a failed save also leaves edit mode on
-                ' the toolbar.
-                sSetBotoesEdit(False)
             Case "EXCLUI"
                 'Check access rights of the current user
                 If Not CR_f76ChecaUsrPriv(lsUsrPrivInd, PRIV_EXC, 0) Then
                     Exit Sub
                 End If
                 'Display a confirmation message
-                CRTBAR2.CR_SetBotao(CRTB_EXCLUI, CRTB_DESAB)
                 If oErr.CR_Msg(12, 292, "Confirmação") <> MsgBoxResult.Yes Then
                     Exit Sub
                 End If
+                CRTBAR2.CR_SetBotao(CRTB_EXCLUI, CRTB_DESAB)
                 MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
                 With oCesLtLoc
                     .CodEmpresa = HSIS.CodEmpresa
