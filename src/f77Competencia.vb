@@ -22,6 +22,7 @@ Partial Friend Class f77Competencia
     Dim sCodGrupoFator As String = "" 'Cód.Gr.Fator
     Dim sCodGrpFtNome As String = "" 'Descr.Gr.Fator
     Dim sCodFator As String = "" 'cód. fator
+    Dim bCarregaCompet As Boolean = False 'grid de competências em carga
 
 
     Private Sub CRTBAR1_Clicado(ByVal Button As VBLibrary.VB6Button) Handles CRTBAR1.Clicado
@@ -146,6 +147,7 @@ Partial Friend Class f77Competencia
         Exit Sub
 
 L_ERR_Handler:
+        Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
         Call oErr.CR_ExibeErros(Err.Number, Err.Description, CRErro80.CRIcone.ICONE_ERRO, "Operação", 0)
 
     End Sub
@@ -318,6 +320,7 @@ L_ERR_Handler:
         wNumLinha = 1
 
         wCompet = oCompet
+        bCarregaCompet = True
         Do While wCompet.Retorno = 0
 
             Me.Grid1.Row = wNumLinha
@@ -346,6 +349,7 @@ L_ERR_Handler:
         'destruido o Obj
         wCompet = Nothing
 L_EXIT:
+        bCarregaCompet = False
         Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
         Exit Sub
 
@@ -355,6 +359,7 @@ L_ERR_Handler:
 
     End Sub
     Private Sub Grid1_Click() Handles Grid1.Click
+        If bCarregaCompet Then Exit Sub
 
         With Me.Grid1
 
@@ -495,6 +500,7 @@ L_ERR_Handler:
             fGetDescrFator = wtexto & ""
         End If
 L_EXIT:
+        If Not rs Is Nothing AndAlso rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
         rs = Nothing
         Exit Function
 
