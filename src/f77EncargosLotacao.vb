@@ -225,8 +225,7 @@ TrataErro:
 
             .MontaSet()
             If .Retorno <> 0 Then
-                MousePointer = VBRUN.MousePointerConstants.vbDefault
-                Exit Sub
+                GoTo Sai
             End If
 
             lsLotac = ""
