@@ -811,7 +811,7 @@ TrataErro:
 
         Else
 
-            opCriAbr(0).Value = False
+            opCriAbr(0).Value = True
 
             opCriAbr(1).Enabled = False
             opCriAbr(2).Enabled = False

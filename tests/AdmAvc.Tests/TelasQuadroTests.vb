@@ -268,6 +268,13 @@ Public Class TelasQuadroTests
             Assert.Contains("Fórmula de seleção: {CES_QL_TEMPORARIO.CodEmpresa} = 'T3D' AND {CES_QL_TEMPORARIO.Competencia} >= 202403 AND {CES_QL_TEMPORARIO.Competencia} <= 202403 AND  {CES_QL_TEMPORARIO.NroFilial} In [1]", texto)
             Assert.Contains("[1] Competencia='2024/03 a 2024/03'", texto)
             Assert.Contains("[4] Quebra = 7", texto)
+            ' A user restricted to his own company keeps the selected-company option, and so the filter.
+            HSIS.UsrNivel = 1
+            HSIS.UsrNome = "T3DUSR"
+            Dim g As New f77GrafQLRealizado
+            g.Show(0)
+            Assert.True(g.opCriAbr(0).Value)
+            VBLibrary.VB6Methods.Unload6(g)
         Finally
             For Each j As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot f AndAlso x.Text = f.Text).ToList()
                 j.Close()
