@@ -66,6 +66,11 @@ Partial Friend Class f77PerfilEdita
                 CRTBAR1.CR_SetBarra("00022")
                 VB6Methods.Unload6(Me)
             Case "SALVA"
+                If lblCodGrupoAtv.Caption = "" Then
+                    VB6Methods.MsgBox6("Informe o Grupo de Atividades", VB.MsgBoxStyle.Critical, "Crítica")
+                    CmdPklist.SetFocus()
+                    Exit Sub
+                End If
                 If txCdFator.Text = "" Then
                     oErr.CR_Msg(432, 16, "Crítica")
                     cmdPlst.SetFocus()
