@@ -66,7 +66,7 @@ Partial Friend Class f77QLControle
 				lfLoading = False
 				
 			Case "SALVA"
-				If Not CR77Lib.CR_f76ChecaUsrPriv(lsUsrPrivInd, crEnumPrivilegios.crPrivInclusao, 0) Then Exit Sub
+				If Not CR77Lib.CR_f76ChecaUsrPriv(lsUsrPrivInd, If(liModoEdicao = 1, crEnumPrivilegios.crPrivInclusao, crEnumPrivilegios.crPrivAlteracao), 0) Then Exit Sub
 				
 				If CRLib80.CRBiblioteca.GetTextBoxValue(txeExercicio) = "" Then
 					VBLibrary.VB6Methods.MsgBox6("Informe o Exercício!", MsgBoxStyle.Critical, "crítica")

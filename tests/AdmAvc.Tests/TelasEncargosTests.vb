@@ -122,6 +122,8 @@ Public Class TelasEncargosTests
         TestSession.Abre("T2A")
         TestSession.Sql("DELETE FROM CES_QL_CONTROLE WHERE CodEmpresa='T2A'",
                         "INSERT INTO CES_QL_CONTROLE (CodEmpresa, Exercicio, Situacao) VALUES ('T2A',2019,1)")
+        Dim privAntes As String = D_DES.D_Priv.QLControle
+        D_DES.D_Priv.QLControle = "LA"
         Dim f As New f77QLControle
         Try
             f.Show(0)
@@ -136,7 +138,8 @@ Public Class TelasEncargosTests
             Assert.Equal(1, CInt(TestSession.Valor("SELECT Situacao AS v FROM CES_QL_CONTROLE WHERE CodEmpresa='T2A' AND Exercicio=2020")))
             Assert.Equal({"2020 (Fechado)", "2019 (Fechado)"}, Itens(f.List1))
 
-            ' Reopen 2019 from the list.
+            ' Reopen 2019 from the list, as a user who may change but not include.
+            HSIS.UsrNivel = 1
             f.List1.ListIndex = 1
             Assert.Equal("2019", f.txeExercicio.Text)
             Assert.True(f.optSituacao(1).Value)
@@ -144,6 +147,7 @@ Public Class TelasEncargosTests
             f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CRTBSalva)
             Assert.Equal(0, CInt(TestSession.Valor("SELECT Situacao AS v FROM CES_QL_CONTROLE WHERE CodEmpresa='T2A' AND Exercicio=2019")))
             Assert.Equal({"2020 (Fechado)", "2019 (Aberto)"}, Itens(f.List1))
+            HSIS.UsrNivel = 0
 
             ' Delete 2020 after confirming.
             TestSession.Resposta = MsgBoxResult.Yes
@@ -153,6 +157,7 @@ Public Class TelasEncargosTests
             Assert.Null(TestSession.Valor("SELECT Situacao AS v FROM CES_QL_CONTROLE WHERE CodEmpresa='T2A' AND Exercicio=2020"))
             Assert.Equal({"2019 (Aberto)"}, Itens(f.List1))
         Finally
+            D_DES.D_Priv.QLControle = privAntes
             VBLibrary.VB6Methods.Unload6(f)
         End Try
     End Sub
