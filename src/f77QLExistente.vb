@@ -769,20 +769,20 @@ LinhaCargo:
                 grQLE.Col = 3 : grQLE.ColAlignment(3) = MSFlexGridLib.AlignmentSettings.flexAlignRightCenter : grQLE.Text = CStr(oQLP.QLPQuantidade)
                 grQLE.Col = 4 : grQLE.ColAlignment(4) = MSFlexGridLib.AlignmentSettings.flexAlignRightCenter : grQLE.Text = CStr(oQLP.Quantidade)
                 grQLE.Col = 5 : grQLE.ColAlignment(5) = MSFlexGridLib.AlignmentSettings.flexAlignRightCenter
-                ' Example: 10 planned and 12 actual give -2, which is drawn in the negative color.
-                nDif = oQLP.QLPQuantidade - oQLP.Quantidade
+                ' Example: 10 planned and 8 actual give -2, which is drawn in the negative color.
+                nDif = oQLP.Quantidade - oQLP.QLPQuantidade
                 If nDif < 0 Then grQLE.CellForeColor = VB6Support.FromOleColor6(255)
                 grQLE.Text = CStr(nDif)
                 grQLE.Col = 6 : grQLE.ColAlignment(6) = MSFlexGridLib.AlignmentSettings.flexAlignRightCenter
                 ' Cost columns add remuneration and charges. Planned 1000 + 300 and actual 1200 +
-                ' 360 show 1,300.00 and 1,560.00, with -260.00 in column 8.
+                ' 360 show 1,300.00 and 1,560.00, with 260.00 in column 8.
                 nValor = oQLP.QLPRemuneracao + oQLP.QLPEncargos
                 grQLE.Text = VB6Methods.Format6(nValor, "#,##0.00", 0, 0)
                 grQLE.Col = 7 : grQLE.ColAlignment(7) = MSFlexGridLib.AlignmentSettings.flexAlignRightCenter
                 nReal = oQLP.Remuneracao + oQLP.Encargos
                 grQLE.Text = VB6Methods.Format6(nReal, "#,##0.00", 0, 0)
                 grQLE.Col = 8 : grQLE.ColAlignment(8) = MSFlexGridLib.AlignmentSettings.flexAlignRightCenter
-                nDif = nValor - nReal
+                nDif = nReal - nValor
                 If nDif < 0 Then grQLE.CellForeColor = VB6Support.FromOleColor6(255)
                 grQLE.Text = VB6Methods.Format6(nDif, "#,##0.00", 0, 0)
                 grQLE.Col = 9 : grQLE.ColAlignment(9) = MSFlexGridLib.AlignmentSettings.flexAlignRightCenter : grQLE.Text = CStr(oQLP.Admissoes)

@@ -195,8 +195,8 @@ Public Class TelasQuadroTests
             Assert.Equal("2/5000.00/2500.00/0/0", TestSession.Valor(real & "'C1'"))
             Assert.Equal("1/5000.00/2500.00/1/0", TestSession.Valor(real & "'C2'"))
             Assert.Equal({"1-Matriz T3", "     L1-Vendas",
-                          "          T3P-Empregado T3|C1|Vendedor|3|2|1|9.000,00|7.500,00|1.500,00|0|0|0",
-                          "|C2|Gerente|0|1|-1|0,00|7.500,00|-7.500,00|1|0|0",
+                          "          T3P-Empregado T3|C1|Vendedor|3|2|-1|9.000,00|7.500,00|-1.500,00|0|0|0",
+                          "|C2|Gerente|0|1|1|0,00|7.500,00|7.500,00|1|0|0",
                           "TOTAIS|||3|3|0|9.000,00|15.000,00|6.000,00|1|0|0"}, Linhas(f.grQLE).ToArray())
             Assert.Contains(Itens(f.List1), Function(s) s.StartsWith("2024/03"))
         Finally
