@@ -461,6 +461,7 @@ Retorna:
             ' Non-numeric input was already turned into 0, so 0 passes this check.
             If CShort(txNroMesesAvante.Text) < 0 Or CShort(txNroMesesAvante.Text) > 12 Then
                 VB6Methods.MsgBox6("Número de meses deve estar entre 1 e 12!", MsgBoxStyle.Critical, "Crítica")
+                MousePointer = VBRUN.MousePointerConstants.vbDefault
                 Exit Sub
             End If
 
