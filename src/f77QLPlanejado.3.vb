@@ -330,7 +330,7 @@ Partial Friend Class f77QLPlanejado
 
                     ' CARREGAR PARAMETROS DE ENCARGOS
                     '
-                    If UBound6(Tb_Encargo) > 0 Then
+                    If .Retorno = 0 AndAlso UBound6(Tb_Encargo) > 0 Then
                         For X = 1 To UBound6(Tb_Encargo)
                             Dim ValEnc As Double
 

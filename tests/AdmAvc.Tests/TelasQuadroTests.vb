@@ -133,6 +133,40 @@ Public Class TelasQuadroTests
     End Sub
 
     <Fact>
+    Public Sub QLPlanejado_inclusao_de_cargo_ja_planejado_nao_grava_encargos()
+        Prepara("T3F")
+        TestSession.Sql("UPDATE CES_QL_PARAMETRO SET OrigemOrcamento=2 WHERE CodEmpresa='T3F'",
+                        "DELETE FROM CES_QL_ENCARGOS WHERE CodEmpresa='T3F'",
+                        "INSERT INTO CES_QL_ENCARGOS VALUES ('T3F','T3P','E1',0.2,0,0,0)",
+                        "INSERT INTO CES_QL_PLANEJADO VALUES (202403,'T3F',1,'T3F','L1','T3P','T3F','C1',3,3000,600)")
+        Dim f As New f77QLPlanejado
+        Try
+            f.Show(0)
+            f.txeCompet.Text = "2024/03"
+            f.cmdBusca.Value = True
+            f.CRFILIAL1.CR_SetFilial(1)
+            f.CRLOT1.CR_SetLotacao("L1")
+            f.CRTPES1.CR_SetTipoPessoa("T3P")
+            f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBInclui)
+            QuandoAbrir("JanelaLista", Sub(j)
+                                           Dim lv As ListView = Achar(Of ListView)(j).First()
+                                           lv.Items.Cast(Of ListViewItem)().First(Function(it) it.Text = "C1").Selected = True
+                                           Achar(Of Button)(j).First(Function(b) b.Text = "OK").PerformClick()
+                                       End Sub)
+            f.cmdPList(0).Value = True
+            f.txValorCargo.Text = "1000"
+            f.txQuantidade.Text = "3"
+            TeclaEnter(f.txQuantidade)
+            TestSession.Resposta = MsgBoxResult.Yes
+            f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CRTBSalva)
+            Assert.Contains(TestSession.Mensagens, Function(m) m.EndsWith(oErr.TextoMensagem(15)))
+            Assert.Null(TestSession.Valor("SELECT ValorEncargo AS v FROM CES_QL_PLANEJADO_DET_ENC WHERE CodEmpresa='T3F'"))
+        Finally
+            VBLibrary.VB6Methods.Unload6(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub QLPlanejado_fechado_recusa_a_inclusao()
         Prepara("T3A")
         TestSession.Sql("UPDATE CES_QL_CONTROLE SET Situacao=1 WHERE CodEmpresa='T3A'")
