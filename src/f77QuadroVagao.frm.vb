@@ -79,13 +79,13 @@ Partial Friend Class f77QuadroVagaImp
             chkAnaliticoDet.Enabled = False
             mskCompet.Enabled = False
         Else
-            ' Turning the mode off restores the mask and re-enables the controls, but leaves the
-            ' boxes unchecked.
+            ' Turning the mode off restores the mask and re-enables the controls (Detalhado only
+            ' with Analítico), but leaves the boxes unchecked.
             mskCompet.Mask = "####\/##"
             chkTipoOcupante.Enabled = True
             chkVagasAbertas.Enabled = True
             chkVagasAtivas.Enabled = True
-            chkAnaliticoDet.Enabled = True
+            chkAnaliticoDet.Enabled = (chkAnaliticoMA.Value = 1)
             mskCompet.Enabled = True
         End If
     End Sub
