@@ -151,6 +151,9 @@ Friend Class o76CargoCompet
 			Exit Sub
 		End If
 
+		If Not mDset Is Nothing Then
+			If mDset.State <> ADODB.ObjectStateEnum.adStateClosed Then mDset.Close()
+		End If
 		mDset = Nothing
 		mDset = New ADODB.Recordset
 
@@ -246,6 +249,9 @@ ConfiguraErro:
 		mBuscaChave = True
 
 EndBuscaChave: 
+		If Not mDsetTemp Is Nothing Then
+			If mDsetTemp.State <> ADODB.ObjectStateEnum.adStateClosed Then mDsetTemp.Close()
+		End If
 		mDsetTemp = Nothing
 
 		Exit Function
@@ -321,6 +327,7 @@ ContinueSalva:
 		With oSQL
 			If .CR_Traduz(mSql, False) = False Then
 				i = oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCrLf & .CR_SQLGerado, 16, "Método: Salva", 0)
+				mRetorno = 2
 				Exit Sub
 			End If
 			mCnx.Execute(.CR_SQLGerado)
