@@ -271,6 +271,7 @@ Class o76CargoDescricao
             mvarRetorno = 2
             Exit Sub
         End If
+        If Not mvarDset Is Nothing AndAlso mvarDset.State = ADODB.ObjectStateEnum.adStateOpen Then mvarDset.Close()
         mvarDset = Nothing
         mvarDset = New ADODB.Recordset
 
@@ -376,6 +377,7 @@ Err_Conn:
 
         fBuscaClausula = True
 Err_levantou:
+        If Not tDset Is Nothing AndAlso tDset.State = ADODB.ObjectStateEnum.adStateOpen Then tDset.Close()
         tDset = Nothing
         Exit Function
 
@@ -436,7 +438,7 @@ Err_Conn:
             ' Segment numbers start at 1 and rise with no gaps. fBuscaClausula rebuilds the text
             ' in this order.
             sSql = sSql & CStr(Cont + 1) & ","
-            sSql = sSql & "'" & Trim(oLib.CR_fCheckTexto(Mid(pTexto, Cont * 250 + 1, 250))) & "')"
+            sSql = sSql & "'" & oLib.CR_fCheckTexto(Mid(pTexto, Cont * 250 + 1, 250)) & "')"
 
             mvarCn.Execute(sSql)
         Next Cont
@@ -457,10 +459,13 @@ Err_Conn:
     ''' </summary>
     Private Function fExisteColuna(ByVal pTabela As String, ByVal pColuna As String) As Boolean
         Dim sSql As String
+        Dim tRs As ADODB.Recordset
 
         On Error GoTo Err_Conn
         sSql = "SELECT " & pColuna & " FROM " & pTabela
-        mvarCn.Execute(sSql, , 0)
+        tRs = mvarCn.Execute(sSql, , 0)
+        tRs.Close()
+        tRs = Nothing
 
         fExisteColuna = True
         Exit Function
@@ -684,6 +689,7 @@ BUILD_TABLE:
             mvarRetorno = 2
             Exit Sub
         End If
+        mvarChaveExiste = True
         mvarRetorno = 0
 Err_Sai:
         Exit Sub
@@ -891,6 +897,7 @@ Err_Conn:
 
         On Error Resume Next
 
+        If Not mvarDset Is Nothing AndAlso mvarDset.State = ADODB.ObjectStateEnum.adStateOpen Then mvarDset.Close()
         mvarDset = Nothing
 
     End Sub

@@ -330,9 +330,10 @@ Public Class TelasCargosTests
             Assert.Equal("|", f.txCodGrupoFatores.Text & "|" & f.lblGrupoFatores.Caption)
             Assert.False(f.SSTab1.TabEnabled(1))
 
-            ' J21: a new description; the summary spans three 250-character pieces, the detail two segments.
+            ' J21: a new description; the summary spans three 250-character pieces, the detail two segments,
+            ' the second starting with a space.
             Dim sumario As String = New String("s"c, 250) & New String("u"c, 250) & "fim do sumario"
-            Dim detalhe As String = New String("d"c, 250) & "segundo segmento"
+            Dim detalhe As String = New String("d"c, 250) & " segundo segmento"
             f.txeData.Text = "15032024"
             f.txDescrSum.Text = sumario
             f.txDescrReq.Text = "Superior completo (TI\Redes, d'Avila)"
@@ -351,7 +352,7 @@ Public Class TelasCargosTests
             Assert.Equal("Superior completo (TI\Redes, d'Avila)", rs.Fields("DescrRequis1").Value)
             Assert.Equal("0|", rs.Fields("Pontuacao").Value & "|" & rs.Fields("GrupoFatores").Value)
             Assert.Equal(2L, CLng(TestSession.Valor("SELECT COUNT(*) AS v FROM CES_CARGO_DESCR_DET WHERE CodEmpresa='T1B' AND CodCargo='101'")))
-            Assert.Equal("segundo segmento", TestSession.Valor("SELECT TextoSegmento AS v FROM CES_CARGO_DESCR_DET WHERE CodEmpresa='T1B' AND CodCargo='101' AND NroSegmento=2"))
+            Assert.Equal(" segundo segmento", TestSession.Valor("SELECT TextoSegmento AS v FROM CES_CARGO_DESCR_DET WHERE CodEmpresa='T1B' AND CodCargo='101' AND NroSegmento=2"))
         Finally
             If t IsNot Nothing Then t.Dispose()
             Fecha(f)
