@@ -175,6 +175,7 @@ Friend Class o76DistribSalarial
 			Exit Sub
 		End If
 		
+		sFechaRSet(mDset)
 		mDset = Nothing
 		mDset = New Recordset
 		
@@ -254,6 +255,7 @@ MontaSet_Err:
 			Else
 				Dim tmpLng As Short
 				tmpLng = oErr.CR_ExibeErros(1019, .CR_MsgErro & vbNewLine & .CR_SQLGerado, 16, "Método: Salva", 0)
+				mRetorno = 2
 				Exit Sub
 			End If
 		End With
@@ -294,6 +296,7 @@ Salva_Err:
 		' year. The range runs from day 01 to the month's last day, both written as dd/mm/yyyy.
 		mCompetFinal = CStr(oLib.CR_fUltimoDiaMes(CShort(Val(mMes)), CShort(Val(mAno)))) & "/" & mMes & "/" & mAno
 		
+		sFechaRSet(mDset)
 		mDset = Nothing
 		
 		msqlWhere = msqlWhere & " WHERE fihCodPessoa=pfuCodPessoa"
@@ -334,6 +337,7 @@ Salva_Err:
 			' The same "0" & trick makes a Null count read as 0.
 			mContador = 0 & RSet.Fields("c").Value
 		End If
+		sFechaRSet(RSet)
 		
 		If mContador = 0 Then
 			Dim tmpLng2 As Short
@@ -367,6 +371,7 @@ Salva_Err:
 		sExclui()
 		
 		If mRetorno = 2 Then
+			sFechaRSet(RSet)
 			Exit Sub
 		End If
 		
@@ -386,12 +391,17 @@ Salva_Err:
 				End If
 			Else
 				' In summed mode each person's value comes from their payroll items. A query
-				' failure inside that call stores 0 for the person and the loop carries on.
+				' failure inside that call sets Retorno to 2 and generation stops.
 				mValor = fSomaRubricasFF(RSet.Fields("fihCodPessoa").Value, pCompet)
+				If mRetorno = 2 Then
+					sFechaRSet(RSet)
+					Exit Sub
+				End If
 			End If
 			
 			sSalva()
 			If mRetorno = 2 Then
+				sFechaRSet(RSet)
 				Exit Sub
 			End If
 			
@@ -406,17 +416,20 @@ Salva_Err:
 			RaiseEvent Progresso(CShort(mPercent * mContador), mCancela)
 			If mCancela Then
 				mRetorno = 2
+				sFechaRSet(RSet)
 				Exit Sub
 			End If
 			mContador = mContador + 1 'Contador de registros
 		Loop 
 		mRetorno = 0
+		sFechaRSet(RSet)
 		Exit Sub
 		
 BuscaValores_Err: 
 		Dim tmpLng5 As Short
 		tmpLng5 = oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: BuscaValores", 0)
 		mRetorno = 2
+		sFechaRSet(RSet)
 		Exit Sub
 		Resume
 		
@@ -464,6 +477,7 @@ BuscaValores_Err:
 			Else
 				Dim tmpLng As Short
 				tmpLng = oErr.CR_ExibeErros(1019, .CR_MsgErro & vbNewLine & .CR_SQLGerado, 16, "Método: fSomaRubricasFF", 0)
+				mRetorno = 2
 				GoTo Exit_Function
 			End If
 		End With
@@ -477,6 +491,7 @@ BuscaValores_Err:
 		fSomaRubricasFF = mValor
 		
 Exit_Function: 
+		sFechaRSet(SSet)
 		SSet = Nothing
 		Exit Function
 Err_Function: 
@@ -484,6 +499,7 @@ Err_Function:
 		tmpLng2 = oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: fSomaRubricasFF", 0)
 		
 		fSomaRubricasFF = 0
+		mRetorno = 2
 		Resume Exit_Function
 	End Function
 	Private Sub sMoveDados(ByVal pModo As Short)
@@ -550,6 +566,11 @@ Exclui_Err:
 		mRetorno = 2
 		
 	End Sub
+	Private Sub sFechaRSet(ByRef pSet As Recordset)
+		If Not pSet Is Nothing Then
+			If pSet.State = ObjectStateEnum.adStateOpen Then pSet.Close()
+		End If
+	End Sub
 	Public Sub LeProximo()
 		
 		On Error Resume Next
@@ -579,6 +600,7 @@ Exclui_Err:
 		
 		' Only the recordset is released. The connection belongs to the caller and is not closed
 		' here.
+		sFechaRSet(mDset)
 		mDset = Nothing
 		
 	End Sub
