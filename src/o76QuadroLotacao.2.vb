@@ -19,7 +19,7 @@ Partial Friend Class o76QuadroLotacao
         ' more than once, told apart only by Origem.
         Dim iPos As Short = 0
 
-        ' Any runtime error jumps to L2 and ends the method without setting mRetorno, so the list
+        ' Any runtime error jumps to L2 and ends the method with mRetorno set to 2, so the list
         ' may hold only the entries loaded before the error.
         On Error GoTo L2
 
@@ -133,9 +133,12 @@ Partial Friend Class o76QuadroLotacao
 ' Common exit point for every path, normal or failed. The recordset is released here even if a
 ' loop stopped partway.
 L1:
+        On Error Resume Next
+        If Not Rst Is Nothing AndAlso (Rst.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then Rst.Close()
         Rst = Nothing
         Exit Sub
 L2:
+        mRetorno = 2
         Resume L1
     End Sub
 
@@ -157,8 +160,8 @@ L2:
         Dim mComando As String
         Dim Rst As ADODB.Recordset
 
-        ' A runtime error here ends the method quietly through L2. Rows already deleted or
-        ' inserted for earlier origins are not undone, and mRetorno is left unchanged.
+        ' A runtime error here ends the method through L2 with mRetorno set to 2. Rows already
+        ' deleted or inserted for earlier origins are not undone.
         On Error GoTo L2
 
         '________________________________________________  ENCARGOS EMPRESA x  TP PESSOA
@@ -196,15 +199,15 @@ L2:
         mComando = mComando & " AND CodCargo =$[" & pCodcargo & "]"
         mComando = mComando & " AND Origem = %1"
 
-        ' If the delete cannot be translated, the method leaves at once. The recordset opened
-        ' above is not closed on this path.
+        ' If the delete cannot be translated, the method leaves through L1, which closes the
+        ' recordset opened above.
         With oSQL
             If .CR_Traduz(mComando, False) Then
                 mCnx.Execute(.CR_SQLGerado)
             Else
                 oErr.CR_ExibeErros(1019, .CR_MsgErro & vbNewLine & .CR_SQLGerado, 16, "Método: " & "fQLEBuscaComposicaoEncargos", 0)
                 mRetorno = 2
-                Exit Sub
+                GoTo L1
             End If
         End With
 
@@ -302,7 +305,7 @@ L2:
             Else
                 oErr.CR_ExibeErros(1019, .CR_MsgErro & vbNewLine & .CR_SQLGerado, 16, "Método: " & "fQLEBuscaComposicaoEncargos", 0)
                 mRetorno = 2
-                Exit Sub
+                GoTo L1
             End If
         End With
 
@@ -390,7 +393,7 @@ L2:
             Else
                 oErr.CR_ExibeErros(1019, .CR_MsgErro & vbNewLine & .CR_SQLGerado, 16, "Método: " & "fQLEBuscaComposicaoEncargos", 0)
                 mRetorno = 2
-                Exit Sub
+                GoTo L1
             End If
         End With
 
@@ -441,9 +444,12 @@ L2:
         Rst = Nothing
 
 L1:
+        On Error Resume Next
+        If Not Rst Is Nothing AndAlso (Rst.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then Rst.Close()
         Rst = Nothing
         Exit Sub
 L2:
+        mRetorno = 2
         Resume L1
     End Sub
 
