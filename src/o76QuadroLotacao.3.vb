@@ -82,6 +82,7 @@ Partial Friend Class o76QuadroLotacao
 
     With CR77Lib.oSQL
       If .CR_Traduz(lSQL) Then
+        If Not fdoRS Is Nothing AndAlso fdoRS.State = ADODB.ObjectStateEnum.adStateOpen Then fdoRS.Close()
         fdoRS = mCnx.Execute(.CR_SQLGerado, , 0)
       Else
         Call CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCr & vbLf & .CR_SQLGerado, 16, "Método: QLE_BuscaComposicaoEncargos", 0)
@@ -105,6 +106,7 @@ Partial Friend Class o76QuadroLotacao
 
     With CR77Lib.oSQL
       If .CR_Traduz(lSQL) Then
+        If Not fdoRS Is Nothing AndAlso fdoRS.State = ADODB.ObjectStateEnum.adStateOpen Then fdoRS.Close()
         fdoRS = mCnx.Execute(.CR_SQLGerado, , 0)
       Else
         Call CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCr & vbLf & .CR_SQLGerado, 16, "Método: QLE_BuscaComposicaoEncargos", 0)
@@ -127,12 +129,15 @@ Partial Friend Class o76QuadroLotacao
 ' The result and pEncargoValor are assigned only after all three queries succeed. Any earlier exit
 ' therefore leaves both at 0.
 Libera:
+    If Not fdoRS Is Nothing AndAlso fdoRS.State = ADODB.ObjectStateEnum.adStateOpen Then fdoRS.Close()
     fdoRS = Nothing
 
     Exit Function
 
-' Unlike the other methods, a runtime error here shows no message. It only zeroes both outputs.
+' Like the other methods, a runtime error here shows a message and sets mRetorno. It also zeroes both outputs.
 Trata_Erro:
+    Call CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: QLE_BuscaComposicaoEncargos", 0)
+    mRetorno = 2
     QLE_BuscaComposicaoEncargos = 0
     pEncargoValor = 0
 
@@ -178,6 +183,7 @@ Trata_Erro:
     End If
 
 Libera:
+    If Not fdoRS Is Nothing AndAlso fdoRS.State = ADODB.ObjectStateEnum.adStateOpen Then fdoRS.Close()
     fdoRS = Nothing
     Exit Function
 
@@ -281,6 +287,7 @@ TrataErro:
 
     With CR77Lib.oSQL
       If .CR_Traduz(lSQL) Then
+        If Not fdoRS Is Nothing AndAlso fdoRS.State = ADODB.ObjectStateEnum.adStateOpen Then fdoRS.Close()
         fdoRS = mCnx.Execute(.CR_SQLGerado, , 0)
       Else
         Call CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCr & vbLf & .CR_SQLGerado, 16, "Método: QLP_RecalculaOrcamento", 0)
@@ -394,6 +401,10 @@ TrataErro:
       vCont = vCont + 1
 
       RaiseEvent Progresso(CShort(vPerc * vCont), vCanc)
+      If vCanc Then
+        mRetorno = 2
+        GoTo Libera
+      End If
 
       fdoRS.MoveNext()
 
@@ -405,6 +416,7 @@ TrataErro:
     mRetorno = 0
 
 Libera:
+    If Not fdoRS Is Nothing AndAlso fdoRS.State = ADODB.ObjectStateEnum.adStateOpen Then fdoRS.Close()
     fdoRS = Nothing
     Exit Sub
 
