@@ -61,6 +61,8 @@ Partial Friend Class o76QuadroLotacao
                     wSql = wSql & " AND Q.NroFilial = %" & mNroFilial
                 End If
                 If mCodLotacao <> "" Then
+                    wSql = wSql & " AND Q.CodEmpresaLotacao = ?"
+                    wParams.Add(mCodEmpresaLotacao)
                     wSql = wSql & " AND Q.CodLotacao = ?"
                     wParams.Add(mCodLotacao)
                 End If
