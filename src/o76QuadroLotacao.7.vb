@@ -70,6 +70,7 @@ Partial Friend Class o76QuadroLotacao
 				vRs.MoveNext()
 			Loop 
 		End If
+		vRs.Close()
 		
 		' With no people found, the method stops before the deletes, so the existing table for the
 		' month stays.
@@ -245,6 +246,12 @@ Partial Friend Class o76QuadroLotacao
 		mRetorno = 0
 		
 TerminoFunc: 
+		If Not vRs Is Nothing Then
+			If vRs.State = ObjectStateEnum.adStateOpen Then vRs.Close()
+		End If
+		If Not vRsConta Is Nothing Then
+			If vRsConta.State = ObjectStateEnum.adStateOpen Then vRsConta.Close()
+		End If
 		vRs = Nothing
 		vRsConta = Nothing
 		Exit Sub
@@ -270,6 +277,7 @@ GravaQuadro:
             vRsConta = mCnx.Execute(oSQL.CR_SQLGerado, , 0)
         Else
             Call oErr.CR_ExibeErros(1019, oSQL.CR_MsgErro & vbCrLf & oSQL.CR_SQLGerado, vbCritical, "Método: QLE_GeraQuadroReal", 0)
+            mRetorno = 2
             GoTo TerminoFunc
         End If
 
@@ -314,6 +322,7 @@ GravaQuadro:
             vSQL = vSQL & " AND CodCargo =$[" & vRs.Fields("fihCodCargo").Value & "]"
 
         End If
+        vRsConta.Close()
 
         If oSQL.CR_Traduz(vSQL, False) Then
             mCnx.Execute(oSQL.CR_SQLGerado)
