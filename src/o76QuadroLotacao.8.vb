@@ -101,6 +101,7 @@ Partial Class o76QuadroLotacao
 				r1.MoveNext()
 			Loop 
 		End If
+		r1.Close()
 		If Registros = 0 Then
 			Call oErr.CR_ExibeErros(716, "", 16, "Método: QLE_GeraQuadroRealTransf", 1)
 			mRetorno = 2
@@ -265,9 +266,10 @@ LoopInputDadosCes:
 			End If
 			Registros = Registros + 1
 		Loop 
+		r1.Close()
 		
 		'02) SELECIONAR FUNCIONÁRIOS DA EMPRESA 2
-		SQL = "SELECT FF.fihCodPessoa,FF.fihCodLotacao,FF.fihCodCargo," & " FF.fihNroFilial,FF.fihTipoPessoa"
+		SQL = "SELECT DISTINCT FF.fihCodPessoa,FF.fihCodLotacao,FF.fihCodCargo," & " FF.fihNroFilial,FF.fihTipoPessoa"
 		SQL = SQL & " FROM FICHAFINANC_HEADER FF,  TIPOFOLHA TF"
 		SQL = SQL & " WHERE FF.fihTipoFolhaSecund=TF.tflCodFolha"
 		SQL = SQL & " AND TF.tflFolhaConsolidadora = %1"
@@ -307,6 +309,12 @@ LoopPxFunc2:
 		mRetorno = 0
 		
 vbFinally: 
+		If Not r1 Is Nothing Then
+			If r1.State = ObjectStateEnum.adStateOpen Then r1.Close()
+		End If
+		If Not rCes Is Nothing Then
+			If rCes.State = ObjectStateEnum.adStateOpen Then rCes.Close()
+		End If
 		r1 = Nothing
 		rCes = Nothing
 		Exit Sub
@@ -331,6 +339,7 @@ loopCES:
 			rCes = mCnx.Execute(oSQL.CR_SQLGerado, , 0)
 		Else
 			Call oErr.CR_ExibeErros(1019, oSQL.CR_MsgErro & vbCrLf & oSQL.CR_SQLGerado, 16, "Método: QLE_GeraQuadroRealTransf", 0)
+			mRetorno = 2
 			GoTo vbFinally
 		End If
 		If rCes.EOF Then
@@ -367,6 +376,7 @@ loopCES:
 			SQL = SQL & " AND CodEmpresaCargo =$[" & P_EmpCargo & "]"
 			SQL = SQL & " AND CodCargo =$[" & r1.Fields("fihCodCargo").Value & "]"
 		End If
+		rCes.Close()
 		If oSQL.CR_Traduz(SQL, False) Then
 			mCnx.Execute(oSQL.CR_SQLGerado, , -1)
 		Else
@@ -392,6 +402,7 @@ loopDados:
 			rCes = mCnx.Execute(oSQL.CR_SQLGerado, , 0)
 		Else
 			Call oErr.CR_ExibeErros(1019, oSQL.CR_MsgErro & vbCrLf & oSQL.CR_SQLGerado, 16, "Método: QLE_GeraQuadroRealTransf", 0)
+			mRetorno = 2
 			GoTo vbFinally
 		End If
 		If rCes.EOF Then
@@ -426,6 +437,7 @@ loopDados:
 			SQL = SQL & " AND CodEmpresaCargo =$[" & P_EmpCargo & "]"
 			SQL = SQL & " AND CodCargo =$[" & r1.Fields("fihCodCargo").Value & "]"
 		End If
+		rCes.Close()
 		If oSQL.CR_Traduz(SQL, False) Then
 			mCnx.Execute(oSQL.CR_SQLGerado, , -1)
 		Else
