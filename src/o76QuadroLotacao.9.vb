@@ -143,6 +143,7 @@ Partial Class o76QuadroLotacao
             End If
         End If
 
+        wRegs.Close()
         If wWTotal = 0 Then
             wErro = CR77Lib.oErr.CR_ExibeErros(669, "", 16, "Método: QLP_GeraQuadroInicial", 1)
             mRetorno = 2
@@ -423,11 +424,13 @@ GravaQuadro:
                 ' the headcount of 1.
                 If (pVincMovimQuadroVagas = 1 And pQtdeQuadroVagas = 1) And wmovVaga <> 0 Then
                     wSQL = wSQL & "%" & wmovVaga
+                    wSQL = wSQL & ",#" & Format6(wValorFinal * wmovVaga, "##0.00", 0, 0)
+                    wSQL = wSQL & ",#" & Format6(wResultado * wmovVaga, "##0.00", 0, 0) & ")"
                 Else
                     wSQL = wSQL & "%1"
+                    wSQL = wSQL & ",#" & wValorFinal
+                    wSQL = wSQL & ",#" & wResultado & ")"
                 End If
-                wSQL = wSQL & ",#" & wValorFinal
-                wSQL = wSQL & ",#" & wResultado & ")"
             Else
                 wSQL = "UPDATE CES_QL_PLANEJADO"
                 ' In this branch, quantity and amounts are set rather than accumulated: salary
@@ -451,6 +454,7 @@ GravaQuadro:
                 wSQL = wSQL & " AND CodCargo =$[" & wCargo & "]"
 
             End If
+            wRegs2.Close()
 
             With CR77Lib.oSQL
                 If .CR_Traduz(wSQL, False) Then
