@@ -166,6 +166,7 @@ QLC_SetSituacao_sai:
 		Exit Sub
 QLC_SetSituacao_err:
 		mRet = CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: QLC_SetSituacao", 0)
+		mRetorno = 2
 		Resume QLC_SetSituacao_sai
 	End Sub
 
@@ -210,6 +211,7 @@ QLC_ExcluiSituacao_sai:
 		Exit Sub
 QLC_ExcluiSituacao_err:
 		mRet = CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: QLC_ExcluiSituacao", 0)
+		mRetorno = 2
 		Resume QLC_ExcluiSituacao_sai
 	End Sub
 
@@ -261,6 +263,7 @@ QLC_MontaSet_sai:
 		Exit Sub
 QLC_MontaSet_err:
 		mRet = CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: QLC_MontaSet", 0)
+		mRetorno = 2
 		Resume QLC_MontaSet_sai
 	End Sub
 
@@ -390,6 +393,7 @@ QLC_MontaSet_err:
 		fQLPCopiaQuadroAnterior = True
 fQLPCopiaQuadroAnterior_sai:
 		'Libera dataSet
+		If Not mDsetPlanejado Is Nothing AndAlso mDsetPlanejado.State = ObjectStateEnum.adStateOpen Then mDsetPlanejado.Close()
 		mDsetPlanejado = Nothing
 		Exit Function
 fQLPCopiaQuadroAnterior_err:
@@ -477,6 +481,7 @@ fQLPCopiaQuadroAnterior_err:
 			mPercEncargoEmp = 0 & mDsetAux.Fields("PENC").Value
 			mValEncargoEmp = 0 & mDsetAux.Fields("VENC").Value
 		End If
+		mDsetAux.Close()
 		' Ev.9.01'H.63
 		mSql = "SELECT  SUM(PercEncargo) AS PENC, SUM(VlrEncargo1) AS VENC"
 		mSql = mSql & " FROM CES_QL_LOTAC_ENCARGO"
@@ -498,6 +503,7 @@ fQLPCopiaQuadroAnterior_err:
 			mPercEncargoLot = 0 & mDsetAux.Fields("PENC").Value
 			mValEncargoLot = 0 & mDsetAux.Fields("VENC").Value
 		End If
+		mDsetAux.Close()
 		'=================================================================================================
 		mSql = "SELECT  SUM(PercEncargo) AS PENC, SUM(VlrEncargo1) AS VENC"
 		' Ev.9.01'H.63
@@ -524,6 +530,7 @@ fQLPCopiaQuadroAnterior_err:
 		'ENCARGOS EM VALOR
 		pEncargoValor = mValEncargoEmp + mValEncargoLot + mValEncargoFil
 fQLEBuscaComposicaoEncargos_sai:
+		If Not mDsetAux Is Nothing AndAlso mDsetAux.State = ObjectStateEnum.adStateOpen Then mDsetAux.Close()
 		mDsetAux = Nothing
 		Exit Function
 fQLEBuscaComposicaoEncargos_err:
