@@ -473,7 +473,7 @@ MoveDados_TrataErro:
         strsql = "DELETE FROM " & mvarBDEsquema & "CES_QL_FILIAL_ENCARGO"
         strsql = strsql & " WHERE "
         strsql = strsql & " CodEmpresa ='" & Replace(mCodEmpresa, "'", "''") & "'"
-        strsql = strsql & " AND NroFilial ='" & mNroFilial & "'"
+        strsql = strsql & " AND NroFilial =" & mNroFilial
         strsql = strsql & " AND CodEncargo = '" & Replace(mCodEncargo, "'", "''") & "'"
 
         ' A delete that matches no row raises no error, so Retorno is 0 either way.
