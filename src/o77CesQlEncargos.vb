@@ -158,6 +158,7 @@ Friend Class o77CesQlEncargos
 			Exit Sub
 		End If
 		
+		If Not mDset Is Nothing AndAlso mDset.State <> ADODB.ObjectStateEnum.adStateClosed Then mDset.Close()
 		mDset = Nothing
 		mDset = New ADODB.Recordset
 		
@@ -242,6 +243,7 @@ ErrorHandler:
 		mBuscaChave = True
 		
 Saida: 
+		If Not mDSetBusca Is Nothing AndAlso mDSetBusca.State <> ADODB.ObjectStateEnum.adStateClosed Then mDSetBusca.Close()
 		mDSetBusca = Nothing
 		Exit Function
 		
@@ -319,6 +321,7 @@ Reprocessa:
 				mCnx.Execute(.CR_SQLGerado, , -1)
 			Else 
 				oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCrLf & .CR_SQLGerado, 16, "Método: Salva", 0)
+				mRetorno = 2
 				Exit Sub
 			End If
 		End With
@@ -452,6 +455,7 @@ ErrorHandler:
 	Private Sub Class_Terminate_VB6()
 		On Error Resume Next
 		
+		If Not mDset Is Nothing AndAlso mDset.State <> ADODB.ObjectStateEnum.adStateClosed Then mDset.Close()
 		mDset = Nothing
 		mCnx = Nothing
 		
