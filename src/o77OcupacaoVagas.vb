@@ -169,6 +169,9 @@ Friend Class o77OcupacaoVagas
 			Exit Sub
 		End If 
 		
+		If Not mDset Is Nothing Then
+			If (mDset.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then mDset.Close()
+		End If
 		mDset = Nothing
         mDset = New ADODB.Recordset
 		
@@ -273,6 +276,7 @@ Trata_Erro_MontaSet:
         mBuscaChave = True
 
 Fim:
+        If Not Ds Is Nothing Then Ds.Close()
         Ds = Nothing
 
         Exit Function
@@ -332,6 +336,7 @@ Trata_Erro:
         End If
 
 Fim:
+        If Not Ds Is Nothing Then Ds.Close()
         Ds = Nothing
 
         Exit Function
@@ -421,6 +426,7 @@ Monta_SQL:
                 mCnx.Execute(.CR_SQLGerado)
             Else
                 Call CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCrLf & .CR_SQLGerado, 16, "Método: Salva", 0)
+                mRetorno = 2
                 Exit Sub
             End If
         End With
@@ -575,11 +581,14 @@ Trata_Erro:
 
 
     ''' <summary>
-    ''' Only drops the references; the recordset and connection are not closed here.
+    ''' Closes the recordset and drops the references; the connection is not closed here.
     ''' </summary>
     Private Sub Class_Terminate_VB6()
         On Error Resume Next
         
+        If Not mDset Is Nothing Then
+            If (mDset.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then mDset.Close()
+        End If
         mDset = Nothing
 
         mCnx = Nothing
