@@ -397,6 +397,7 @@ Friend Class o77QuadroVagas
             Exit Sub
         End If
 
+        If Not mDset Is Nothing AndAlso mDset.State = ADODB.ObjectStateEnum.adStateOpen Then mDset.Close()
         mDset = Nothing
         mDset = New Recordset
 
@@ -478,6 +479,7 @@ Err_MontaSet:
             mRetorno = 2
             Exit Sub
         End If
+        If Not mDset Is Nothing AndAlso mDset.State = ADODB.ObjectStateEnum.adStateOpen Then mDset.Close()
         mDset = Nothing
         mDset = New Recordset
         strSQL = "SELECT mteCodEmpresa, pfuCodPessoa,pfuCodLotacao,pffCodCargo,mteNroFilial,pesTipoPessoa"
@@ -539,6 +541,7 @@ Err_MontaSet:
             Exit Sub
         End If
 
+        If Not mDset Is Nothing AndAlso mDset.State = ADODB.ObjectStateEnum.adStateOpen Then mDset.Close()
         mDset = Nothing
         mDset = New Recordset
 
@@ -574,7 +577,10 @@ Err_MontaSet:
             Call sMoveDados()
         End If
 
+        Exit Sub
+
 Exit_MontaSet:
+        If Not mDset Is Nothing AndAlso mDset.State = ADODB.ObjectStateEnum.adStateOpen Then mDset.Close()
         mDset = Nothing
         Exit Sub
 
@@ -633,6 +639,7 @@ Err_MontaSet:
         mBuscaChave = True
 
 Exit_BuscaChave:
+        If Not vObjRst Is Nothing AndAlso vObjRst.State = ADODB.ObjectStateEnum.adStateOpen Then vObjRst.Close()
         vObjRst = Nothing
         Exit Function
 
@@ -818,6 +825,7 @@ Monta_SQL:
                 Call mCnx.Execute(vSQLGerado, , ExecuteOptionEnum.adOptionUnspecified)
             Else
                 Call oErr.CR_ExibeErros(1019, (.CR_MsgErro & vbCrLf & .CR_SQLGerado), 16, "Método: Salva", 0)
+                mRetorno = 2
                 Exit Sub
             End If
         End With
@@ -1222,6 +1230,7 @@ Err_ExcluiGeral:
         End If
 
 Exit_CalcNroRegs:
+        If Not vObjRst Is Nothing AndAlso vObjRst.State = ADODB.ObjectStateEnum.adStateOpen Then vObjRst.Close()
         vObjRst = Nothing
         Exit Function
 
@@ -1277,6 +1286,7 @@ Exit_LeProximo:
 
 	Private Sub Class_Terminate_VB6()
 		On Error Resume Next
+		If Not mDset Is Nothing AndAlso mDset.State = ADODB.ObjectStateEnum.adStateOpen Then mDset.Close()
 		mDset = Nothing
 		mCnx = Nothing
 	End Sub
