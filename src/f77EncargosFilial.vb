@@ -292,8 +292,7 @@ TrataErro:
             ' A nonzero Retorno right after MontaSet means no rows to show, and the grid keeps
             ' only the header.
             If .Retorno <> 0 Then
-                Me.MousePointer = MousePointerConstants.vbDefault
-                Exit Sub
+                GoTo TrataSaida
             End If
 
             ' Rows must arrive grouped by NroFilial; the branch number and name are written only
