@@ -103,6 +103,7 @@ Friend Class o77CES_CONHECIMENTO
             Exit Sub
         End If
 
+        If Not mDset Is Nothing AndAlso mDset.State = ADODB.ObjectStateEnum.adStateOpen Then mDset.Close()
         mDset = Nothing
         mSql = "SELECT TipoConhecimento, TextoSequencia FROM CES_CONHECIMENTO"
         mSql = mSql & " WHERE CodEmpresa = ?"
@@ -191,6 +192,7 @@ ConfiguraErro:
         If Not mDsetSeq.EOF Then
             If Not IsDBNull(mDsetSeq.Fields("UltSeq").Value) Then lSeq = CInt(mDsetSeq.Fields("UltSeq").Value)
         End If
+        If Not mDsetSeq Is Nothing AndAlso mDsetSeq.State = ADODB.ObjectStateEnum.adStateOpen Then mDsetSeq.Close()
         mDsetSeq = Nothing
 
         mSql = "INSERT INTO CES_CONHECIMENTO (CodEmpresa, CodCargo, TipoConhecimento, NroSequencia, TextoSequencia)"
@@ -232,6 +234,7 @@ ConfiguraErro:
 
     Private Sub Class_Terminate_VB6()
         On Error Resume Next
+        If Not mDset Is Nothing AndAlso mDset.State = ADODB.ObjectStateEnum.adStateOpen Then mDset.Close()
         mDset = Nothing
         mCnx = Nothing
     End Sub
