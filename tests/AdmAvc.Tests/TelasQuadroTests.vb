@@ -133,6 +133,40 @@ Public Class TelasQuadroTests
     End Sub
 
     <Fact>
+    Public Sub QLPlanejado_inclusao_de_cargo_ja_planejado_nao_grava_encargos()
+        Prepara("T3F")
+        TestSession.Sql("UPDATE CES_QL_PARAMETRO SET OrigemOrcamento=2 WHERE CodEmpresa='T3F'",
+                        "DELETE FROM CES_QL_ENCARGOS WHERE CodEmpresa='T3F'",
+                        "INSERT INTO CES_QL_ENCARGOS VALUES ('T3F','T3P','E1',0.2,0,0,0)",
+                        "INSERT INTO CES_QL_PLANEJADO VALUES (202403,'T3F',1,'T3F','L1','T3P','T3F','C1',3,3000,600)")
+        Dim f As New f77QLPlanejado
+        Try
+            f.Show(0)
+            f.txeCompet.Text = "2024/03"
+            f.cmdBusca.Value = True
+            f.CRFILIAL1.CR_SetFilial(1)
+            f.CRLOT1.CR_SetLotacao("L1")
+            f.CRTPES1.CR_SetTipoPessoa("T3P")
+            f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBInclui)
+            QuandoAbrir("JanelaLista", Sub(j)
+                                           Dim lv As ListView = Achar(Of ListView)(j).First()
+                                           lv.Items.Cast(Of ListViewItem)().First(Function(it) it.Text = "C1").Selected = True
+                                           Achar(Of Button)(j).First(Function(b) b.Text = "OK").PerformClick()
+                                       End Sub)
+            f.cmdPList(0).Value = True
+            f.txValorCargo.Text = "1000"
+            f.txQuantidade.Text = "3"
+            TeclaEnter(f.txQuantidade)
+            TestSession.Resposta = MsgBoxResult.Yes
+            f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CRTBSalva)
+            Assert.Contains(TestSession.Mensagens, Function(m) m.EndsWith(oErr.TextoMensagem(15)))
+            Assert.Null(TestSession.Valor("SELECT ValorEncargo AS v FROM CES_QL_PLANEJADO_DET_ENC WHERE CodEmpresa='T3F'"))
+        Finally
+            VBLibrary.VB6Methods.Unload6(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub QLPlanejado_fechado_recusa_a_inclusao()
         Prepara("T3A")
         TestSession.Sql("UPDATE CES_QL_CONTROLE SET Situacao=1 WHERE CodEmpresa='T3A'")
@@ -195,10 +229,29 @@ Public Class TelasQuadroTests
             Assert.Equal("2/5000.00/2500.00/0/0", TestSession.Valor(real & "'C1'"))
             Assert.Equal("1/5000.00/2500.00/1/0", TestSession.Valor(real & "'C2'"))
             Assert.Equal({"1-Matriz T3", "     L1-Vendas",
-                          "          T3P-Empregado T3|C1|Vendedor|3|2|1|9.000,00|7.500,00|1.500,00|0|0|0",
-                          "|C2|Gerente|0|1|-1|0,00|7.500,00|-7.500,00|1|0|0",
+                          "          T3P-Empregado T3|C1|Vendedor|3|2|-1|9.000,00|7.500,00|-1.500,00|0|0|0",
+                          "|C2|Gerente|0|1|1|0,00|7.500,00|7.500,00|1|0|0",
                           "TOTAIS|||3|3|0|9.000,00|15.000,00|6.000,00|1|0|0"}, Linhas(f.grQLE).ToArray())
             Assert.Contains(Itens(f.List1), Function(s) s.StartsWith("2024/03"))
+        Finally
+            VBLibrary.VB6Methods.Unload6(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub QLExistente_com_planejado_anterior_mostra_os_encargos_do_mes()
+        Prepara("T3E")
+        TestSession.Sql("INSERT INTO CES_QL_PLANEJADO VALUES (202402,'T3E',1,'T3E','L1','T3P','T3E','C1',3,6000,3000)",
+                        "INSERT INTO CES_QL_EXISTENTE VALUES (202403,'T3E',1,'T3E','L1','T3P','T3E','C1',2,5000,2500,0,0,0)",
+                        "INSERT INTO CES_QL_EXISTENTE_DET_ENC VALUES (202403,'T3E',1,'T3E','L1','T3P','T3E','C1','INSS',1,150)",
+                        "INSERT INTO CES_QL_EXISTENTE_DET_ENC VALUES (202402,'T3E',1,'T3E','L1','T3P','T3E','C1','INSS',1,99)")
+        Dim f As New f77QLExistente
+        Try
+            f.Show(0)
+            f.txeCompet.Text = "2024/03"
+            Assert.Equal("Planejado 2024/02", f.lblUltPlanejado.Caption)
+            f.cmdBusca.Value = True
+            Assert.Equal(150.0, CDbl(TestSession.Valor("SELECT ValorEncargo AS v FROM CES_QL_TEMPORARIO_DET_ENC WHERE CodEmpresa='T3E' AND Competencia=202403 AND CodEncargo='INSS'")))
         Finally
             VBLibrary.VB6Methods.Unload6(f)
         End Try
@@ -249,6 +302,13 @@ Public Class TelasQuadroTests
             Assert.Contains("Fórmula de seleção: {CES_QL_TEMPORARIO.CodEmpresa} = 'T3D' AND {CES_QL_TEMPORARIO.Competencia} >= 202403 AND {CES_QL_TEMPORARIO.Competencia} <= 202403 AND  {CES_QL_TEMPORARIO.NroFilial} In [1]", texto)
             Assert.Contains("[1] Competencia='2024/03 a 2024/03'", texto)
             Assert.Contains("[4] Quebra = 7", texto)
+            ' A user restricted to his own company keeps the selected-company option, and so the filter.
+            HSIS.UsrNivel = 1
+            HSIS.UsrNome = "T3DUSR"
+            Dim g As New f77GrafQLRealizado
+            g.Show(0)
+            Assert.True(g.opCriAbr(0).Value)
+            VBLibrary.VB6Methods.Unload6(g)
         Finally
             For Each j As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot f AndAlso x.Text = f.Text).ToList()
                 j.Close()
