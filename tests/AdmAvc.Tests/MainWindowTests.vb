@@ -157,7 +157,7 @@ Public Class MainWindowTests
         Return Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
     End Function
 
-    ' ---- J1 start ----
+    ' ---- start ----
 
     <Fact>
     Public Sub J1_Inicio_conecta_identifica_e_para_na_licenca()
@@ -191,7 +191,7 @@ Public Class MainWindowTests
         End Try
     End Sub
 
-    ' ---- J2 select company ----
+    ' ---- select company ----
 
     <Fact>
     Public Sub J2_Selecao_de_empresa()
@@ -231,7 +231,7 @@ Public Class MainWindowTests
         Assert.Equal("2|False|True|True|T5B", repete)
     End Sub
 
-    ' ---- J3 change password ----
+    ' ---- change password ----
 
     <Fact>
     Public Sub J3_Troca_de_senha_registra_na_auditoria()
@@ -251,7 +251,7 @@ Public Class MainWindowTests
         Assert.Equal("T5USR", TestSession.Valor("SELECT CodUsuario AS v FROM CR_AUDITORIA WHERE CodEmpresa = 'T5A' AND Texto = 'Troca de Senha'"))
     End Sub
 
-    ' ---- J4 lock / unlock ----
+    ' ---- lock / unlock ----
 
     <Fact>
     Public Sub J4_Bloqueia_e_desbloqueia_o_modulo()
@@ -283,7 +283,7 @@ Public Class MainWindowTests
         Assert.Equal("ATIVO|&Bloqueia Módulo...|True|True", desbloqueado)
     End Sub
 
-    ' ---- J5 toolbar titles ----
+    ' ---- toolbar titles ----
 
     <Fact>
     Public Sub J5_Mostra_titulos_da_toolbar_alterna()
@@ -300,7 +300,7 @@ Public Class MainWindowTests
         Assert.Equal({"True/True", "False/False", "True/True"}, estados.ToArray())
     End Sub
 
-    ' ---- J6 exit ----
+    ' ---- exit ----
 
     <Fact>
     Public Sub J6_Sair_pede_confirmacao_e_fecha_a_conexao()
@@ -320,7 +320,7 @@ Public Class MainWindowTests
         Assert.Equal("True|True", sim)
     End Sub
 
-    ' ---- J7 calendar ----
+    ' ---- calendar ----
 
     <Fact>
     Public Sub J7_Calendario_devolve_a_data_escolhida()
@@ -338,7 +338,7 @@ Public Class MainWindowTests
         I_dArgRet = Nothing
     End Sub
 
-    ' ---- J8 calculator ----
+    ' ---- calculator ----
 
     Private Shared Function Calculadoras() As List(Of Integer)
         Dim lista As New List(Of Integer)
@@ -390,7 +390,7 @@ Public Class MainWindowTests
         Assert.Equal(1, abertas2)
     End Sub
 
-    ' ---- J9 help, J10 about, J11 recorder, J14 special reports ----
+    ' ---- help, about, recorder, special reports ----
 
     <Fact>
     Public Sub J9_Ajuda_abre_o_arquivo_de_ajuda()
@@ -458,7 +458,7 @@ Public Class MainWindowTests
         Assert.True(aberto)
     End Sub
 
-    ' ---- J12 customizations ----
+    ' ---- customizations ----
 
     <Fact>
     Public Sub J12_Customizacao_vira_item_de_menu_e_executa()
@@ -480,7 +480,7 @@ Public Class MainWindowTests
         Assert.Equal(1, Auditoria("Customização executada: T5ROTINA"))
     End Sub
 
-    ' ---- J13 factors and grades ----
+    ' ---- factors and grades ----
 
     <Fact>
     Public Sub J13_Fatores_e_graus_inclui_um_grau()
@@ -525,7 +525,7 @@ Public Class MainWindowTests
         End Try
     End Sub
 
-    ' ---- J15 inactivity lock ----
+    ' ---- inactivity lock ----
 
     ''' <summary>Moves the stand-in's last-input time back, as if nobody had touched keyboard or mouse for that long.</summary>
     Private Shared Sub SemEntradaHa(segundos As Integer)

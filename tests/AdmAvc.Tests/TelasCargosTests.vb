@@ -146,7 +146,7 @@ Public Class TelasCargosTests
             Assert.Equal("Comunicacao", f.TxDescFator.Text)
             Assert.Equal("Comunica com clareza", f.TxDescGrau.Text)
 
-            ' J17: delete the clicked factor, confirming.
+            ' Delete the clicked factor, confirming.
             TestSession.Resposta = MsgBoxResult.Yes
             f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBExclui)
             Assert.Single(TestSession.Mensagens)
@@ -317,7 +317,7 @@ Public Class TelasCargosTests
             Assert.Equal("T1GX", f.txCodGrupoFatores.Text)
             f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CRTBCancela)
             f.SSTab1.Tab = 0
-            ' J20: the job comes from the pick list.
+            ' The job comes from the pick list.
             t = QuandoAbrir("JanelaLista", Sub(j) EscolheNaLista(j, "101"))
             f.cmdPList(0).Value = True
             Assert.Empty(Falhas)
@@ -330,7 +330,7 @@ Public Class TelasCargosTests
             Assert.Equal("|", f.txCodGrupoFatores.Text & "|" & f.lblGrupoFatores.Caption)
             Assert.False(f.SSTab1.TabEnabled(1))
 
-            ' J21: a new description; the summary spans three 250-character pieces, the detail two segments,
+            ' A new description; the summary spans three 250-character pieces, the detail two segments,
             ' the second starting with a space.
             Dim sumario As String = New String("s"c, 250) & New String("u"c, 250) & "fim do sumario"
             Dim detalhe As String = New String("d"c, 250) & " segundo segmento"
@@ -422,7 +422,7 @@ Public Class TelasCargosTests
             Assert.Equal(15, CInt(TestSession.Valor("SELECT Pontuacao AS v FROM CES_CARGO_DESCRICAO WHERE CodEmpresa='T1B' AND CodCargo='101'")))
             Assert.Equal(1, CInt(TestSession.Valor("SELECT Origem AS v FROM CES_HABIL_CARGO WHERE CodEmpresa='T1B' AND CodCargo='101' AND CodHabilConhecimento='T1C1'")))
 
-            ' J23: a double-click on the row opens it for edit; the new weight is saved.
+            ' A double-click on the row opens it for edit; the new weight is saved.
             ClicaLinha(f.GridEspecificas, 1, True)
             Assert.True(f.frEdicao.Visible)
             Assert.Equal("Edição", f.frEdicao.Caption)

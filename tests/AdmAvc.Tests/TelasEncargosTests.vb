@@ -79,7 +79,7 @@ Public Class TelasEncargosTests
             Assert.Equal("M.A.P.|1.425,30", Linha(f.Grid1, 7, 1, 2))
             Assert.Equal("MODA|1.000,60", Linha(f.Grid1, 8, 1, 2))
 
-            ' Print (J29): the report request carries this user's rows and the totals shown.
+            ' Print: the report request carries this user's rows and the totals shown.
             Dim antes As Integer = Application.OpenForms.Count
             f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.cr3Imprimir)
             Assert.Equal(antes + 1, Application.OpenForms.Count)

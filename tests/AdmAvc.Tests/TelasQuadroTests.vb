@@ -92,11 +92,11 @@ Public Class TelasQuadroTests
         Try
             f.Show(0)
             f.txeCompet.Text = "2024/03"
-            f.cmdBusca.Value = True                       ' J40: nothing planned yet
+            f.cmdBusca.Value = True                       ' Nothing planned yet
             Assert.False(f.lblSituacao.Visible)
             Assert.Equal({"TOTAIS|||0|0,00"}, Linhas(f.grQLP).ToArray())
 
-            ' J41: filial, lotação and tipo chosen in the selectors, then INCLUI.
+            ' Filial, lotação and tipo chosen in the selectors, then INCLUI.
             f.CRFILIAL1.CR_SetFilial(1)
             f.CRLOT1.CR_SetLotacao("L1")
             f.CRTPES1.CR_SetTipoPessoa("T3P")
@@ -196,7 +196,7 @@ Public Class TelasQuadroTests
             Assert.True(f.optGeracao(1).Value)            ' from the payroll
             f.chkGeraAvante.Value = 1
             f.txMeses.Text = "2"
-            f.cmdGeraQL.Value = True                      ' J47
+            f.cmdGeraQL.Value = True
             Assert.Empty(TestSession.Mensagens)
             For Each compet In {202403, 202404}
                 Assert.Equal("2/5000.00/2500.00", Planejado("T3B", compet, "C1"))
@@ -223,7 +223,7 @@ Public Class TelasQuadroTests
             f.Show(0)
             f.txeCompet.Text = "2024/03"
             Assert.Equal("Planejado 2024/03", f.lblUltPlanejado.Caption)
-            f.cmdGera.Value = True                        ' J49, then J48
+            f.cmdGera.Value = True
             Assert.Empty(TestSession.Mensagens)
             Dim real As String = "SELECT CONCAT(Quantidade,'/',Remuneracao,'/',Encargos,'/',Admissoes,'/',Desligamentos) AS v FROM CES_QL_EXISTENTE WHERE CodEmpresa='T3C' AND Competencia=202403 AND NroFilial=1 AND CodLotacao='L1' AND TipoPessoa='T3P' AND CodCargo="
             Assert.Equal("2/5000.00/2500.00/0/0", TestSession.Valor(real & "'C1'"))
@@ -292,7 +292,7 @@ Public Class TelasQuadroTests
             f.optOpcEmis(1).Value = True                  ' break by filial, detail by cargo
             f.optOpc(2).Value = True
             f.LstFilial.Selected(0) = True
-            f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.cr3Imprimir)   ' J51
+            f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.cr3Imprimir)
             Assert.Empty(TestSession.Mensagens)
             Assert.Equal("2/3", TestSession.Valor("SELECT CONCAT(Quantidade,'/',QuantPlanejada) AS v FROM CES_QL_TEMPORARIO WHERE CodEmpresa='T3D' AND Competencia=202403 AND CodCargo='C1'"))
             Dim rel As CRRelMgr80.CRGerenciadorRelatorios = GetType(f77GrafQLRealizado).GetField("Report1", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
@@ -336,18 +336,18 @@ Public Class TelasQuadroTests
             Assert.Contains(Itens(f.List1), Function(s) s.StartsWith("2024/03"))
             f.txeCompet.Text = "2024/03"
             f.txNroMeses.Text = "1"
-            f.cmdBusca.Value = True                       ' J52, Efetivo Médio, M=D
+            f.cmdBusca.Value = True                       ' Efetivo Médio, M=D
             Assert.Empty(TestSession.Mensagens)
             Assert.Equal("2024/03", f.grRot.TextMatrix(0, 1))
             ' L1: E=(21+20)/2=20.5, 3*100/20.5=14.63; L2: E=10.5, 100/10.5=9.52; total 400/31=12.90.
             Assert.Equal({"1-Matriz T3", "     L1-Vendas|14,63", "     L2-Compras|9,52", "TOTAIS|12,90|0,00|0,00|0,00|0,00|0,00|0,00|0,00|0,00|0,00|0,00|0,00"},
                          Linhas(f.grRot).ToArray())
-            ' J53: a click on L1's index shows its detail over the grid, on the tab the user is on.
+            ' A click on L1's index shows its detail over the grid, on the tab the user is on.
             f.grRot.Col = 1
             ClicaLinha(f.grRot, 2)
             Assert.True(f.frDetalhe.Visible AndAlso f.frDetalhe.Parent.ClientRectangle.Contains(f.frDetalhe.Bounds))
             Assert.Equal("14,63", f.lblIndice.Caption)
-            ' J52: the formula changed after a search rebuilds the grid, M=(A+D)/2: 2.5*100/20.5, 0.5*100/10.5.
+            ' The formula changed after a search rebuilds the grid, M=(A+D)/2: 2.5*100/20.5, 0.5*100/10.5.
             f.chkAdm.Value = 1
             Assert.Equal({"     L1-Vendas|12,19", "     L2-Compras|4,76"}, Linhas(f.grRot).Skip(1).Take(2).ToArray())
         Finally
@@ -364,7 +364,7 @@ Public Class TelasQuadroTests
             f.Show(0)
             f.txeCompet.Text = "2024/03"
             f.txNroMeses.Text = "1"
-            ' J54: mode 5 (multiple of the interval, up) with interval 4.
+            ' Mode 5 (multiple of the interval, up) with interval 4.
             QuandoAbrir("f76Arredondamento", Sub(d)
                                                  Dim a As f76Arredondamento = CType(d, f76Arredondamento)
                                                  a.cbModo.SelectedIndex = 5

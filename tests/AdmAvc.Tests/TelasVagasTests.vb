@@ -3,8 +3,8 @@ Imports System.Reflection
 Imports Xunit
 
 ''' <summary>
-''' Screens of the organogram and of the vacancy table: f76Organograma (J57, J58), f77QuadroVagas
-''' (J59, J60), f77GeracaoQuadroVagas (J62) and f77QuadroVagaImp (J61). Each opens behind the licence
+''' Screens of the organogram and of the vacancy table: f76Organograma, f77QuadroVagas,
+''' f77GeracaoQuadroVagas and f77QuadroVagaImp. Each opens behind the licence
 ''' with the session of TestSession and rows of its own companies (T4A, T4B, T4C).
 ''' </summary>
 Public Class TelasVagasTests
@@ -95,7 +95,7 @@ Public Class TelasVagasTests
             f.List1.ListIndex = 0
             Assert.True(f.cmdBusca.Enabled)
 
-            ' Choosing the filial loads the tree (J57).
+            ' Choosing the filial loads the tree.
             Dim combo As ComboBox = Achar(Of ComboBox)(f.CRFILIAL1).First()
             Assert.DoesNotContain(combo.Items.Cast(Of Object)(), Function(i) i.ToString().Contains("Sul T4"))
             combo.SelectedIndex = Enumerable.Range(0, combo.Items.Count).First(Function(i) combo.Items(i).ToString() = "Matriz T4")
@@ -109,7 +109,7 @@ Public Class TelasVagasTests
             Assert.Equal(Drawing.Color.Blue, l2.ForeColor)        ' has a plan
             Assert.Equal(Drawing.Color.Silver, l1.ForeColor)      ' nothing planned
 
-            ' A click on the planned lotação shows its data (J58).
+            ' A click on the planned lotação shows its data.
             f.TVOrg.SelectedNode = l2
             Assert.Equal("T4L2-Vendas", f.lblLotacao.Caption)
             Assert.Equal("CARLA RESPONSAVEL", f.lblResponsavel.Caption)
@@ -150,7 +150,7 @@ Public Class TelasVagasTests
         Dim f As New f77QuadroVagas
         Dim privAntes As String = D_DES.D_Priv.QuadroVagas
         Try
-            ' Opening lists the vacancies with their occupants (J59).
+            ' Opening lists the vacancies with their occupants.
             f.Show(0)
             With f.grQdrVag
                 Assert.Equal("1-Matriz T4", .TextMatrix(1, 0))
@@ -184,7 +184,7 @@ Public Class TelasVagasTests
             Assert.Equal(1S, f.chkReprovada.Value)
             f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CRTBCancela)
 
-            ' Include (J60): a new number, the filters' position, saved approved.
+            ' Include: a new number, the filters' position, saved approved.
             f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBInclui)
             Assert.True(f.frEdicao.Visible)
             Assert.Equal("2", f.txNroVaga.Text)
@@ -233,7 +233,7 @@ Public Class TelasVagasTests
             f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.CRTBSalva)
             Assert.Equal(Format(Today, "yyyyMM"), TestSession.Valor("SELECT CompetenciaCriacao AS v FROM CES_QL_VAGA WHERE CodEmpresa='T4A' AND NroVaga=" & f.txNroVaga.Text).ToString())
 
-            ' Print opens the vacancy report screen (J61).
+            ' Print opens the vacancy report screen.
             f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBImprime)
             Assert.Contains(Application.OpenForms.Cast(Of Form)(), Function(x) TypeOf x Is f77QuadroVagaImp AndAlso x.Visible)
 
