@@ -2,7 +2,7 @@ Public Class MasterForm
 
     Dim formID As String = String.Empty
 
-    Public Sub b(ByVal id As String)
+    Public Sub SetFormID(ByVal id As String)
 
         Me.formID = id
         If Me.MasterlblTitulo Is Nothing Then
