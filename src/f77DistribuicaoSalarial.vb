@@ -322,7 +322,7 @@ L3:     oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Operação", 0)
 
 #Region " FORM - RECURSOS "
     Private Sub Form_Load() Handles MyBase.Load
-        setaHelpContextID(CType(Me, VBLibrary.VB6Form))
+        setaHelpContextID(Me)
         Top = (45)
         Left = (45)
         Icon = FMDI.Icon

@@ -248,9 +248,7 @@ TrataErro:
     End Sub
 
     Private Sub Form_Load() Handles MyBase.Load
-        Dim Form1 As VBLibrary.VB6Form = Me
-
-        CR77Lib.setaHelpContextID(Form1)
+        CR77Lib.setaHelpContextID(Me)
 
         Me.Icon = FMDI.Icon
         Me.Top = 100
