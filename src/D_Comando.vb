@@ -23,4 +23,9 @@ Module D_Comando
         Next
         D_fExecutaCmd = cmd.Execute()
     End Function
+
+    ''' <summary>Closes a recordset that is open; Nothing or one already closed is left as it is.</summary>
+    Public Sub D_FechaRecordset(ByVal pRs As ADODB.Recordset)
+        If pRs IsNot Nothing AndAlso pRs.State = ADODB.ObjectStateEnum.adStateOpen Then pRs.Close()
+    End Sub
 End Module

@@ -405,7 +405,7 @@ L1:     oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Exibição da Tela 
             fGetDescrFator = DenomFator & ""
         End If
 
-L0:     If Not oRSTmp Is Nothing AndAlso oRSTmp.State = ADODB.ObjectStateEnum.adStateOpen Then oRSTmp.Close()
+L0:     D_FechaRecordset(oRSTmp)
         oRSTmp = Nothing
 
         Exit Function

@@ -603,7 +603,7 @@ Retorno_Pilha:
             fGetDescrFator = sFator & ""
         End If
 Sai_fGetDescrFator:
-        If AdoFatores IsNot Nothing AndAlso AdoFatores.State = ADODB.ObjectStateEnum.adStateOpen Then AdoFatores.Close()
+        D_FechaRecordset(AdoFatores)
         AdoFatores = Nothing
         Exit Function
 Erro_fGetDescrFator:

@@ -500,7 +500,7 @@ L_ERR_Handler:
             fGetDescrFator = wtexto & ""
         End If
 L_EXIT:
-        If Not rs Is Nothing AndAlso rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
+        D_FechaRecordset(rs)
         rs = Nothing
         Exit Function
 

@@ -151,9 +151,7 @@ Friend Class o76CargoCompet
 			Exit Sub
 		End If
 
-		If Not mDset Is Nothing Then
-			If mDset.State <> ADODB.ObjectStateEnum.adStateClosed Then mDset.Close()
-		End If
+		D_FechaRecordset(mDset)
 		mDset = Nothing
 		mDset = New ADODB.Recordset
 
@@ -249,9 +247,7 @@ ConfiguraErro:
 		mBuscaChave = True
 
 EndBuscaChave: 
-		If Not mDsetTemp Is Nothing Then
-			If mDsetTemp.State <> ADODB.ObjectStateEnum.adStateClosed Then mDsetTemp.Close()
-		End If
+		D_FechaRecordset(mDsetTemp)
 		mDsetTemp = Nothing
 
 		Exit Function

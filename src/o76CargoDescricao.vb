@@ -271,7 +271,7 @@ Class o76CargoDescricao
             mvarRetorno = 2
             Exit Sub
         End If
-        If Not mvarDset Is Nothing AndAlso mvarDset.State = ADODB.ObjectStateEnum.adStateOpen Then mvarDset.Close()
+        D_FechaRecordset(mvarDset)
         mvarDset = Nothing
         mvarDset = New ADODB.Recordset
 
@@ -377,7 +377,7 @@ Err_Conn:
 
         fBuscaClausula = True
 Err_levantou:
-        If Not tDset Is Nothing AndAlso tDset.State = ADODB.ObjectStateEnum.adStateOpen Then tDset.Close()
+        D_FechaRecordset(tDset)
         tDset = Nothing
         Exit Function
 
@@ -897,7 +897,7 @@ Err_Conn:
 
         On Error Resume Next
 
-        If Not mvarDset Is Nothing AndAlso mvarDset.State = ADODB.ObjectStateEnum.adStateOpen Then mvarDset.Close()
+        D_FechaRecordset(mvarDset)
         mvarDset = Nothing
 
     End Sub

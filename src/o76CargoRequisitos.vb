@@ -173,7 +173,7 @@ Friend Class o76CargoRequisitos
             Exit Sub
         End If
 
-        If Not mDset Is Nothing AndAlso mDset.State = ADODB.ObjectStateEnum.adStateOpen Then mDset.Close()
+        D_FechaRecordset(mDset)
         mDset = Nothing
         mSql = "SELECT * FROM CES_CARGO_REQUISITO"
         mSql = mSql & " WHERE CodEmpresa = ?"
@@ -241,7 +241,7 @@ ConfiguraErro:
         mChaveExiste = Not mDsetTemp.EOF
         BuscaChave = mChaveExiste
         mBuscaChave = True
-        If Not mDsetTemp Is Nothing AndAlso mDsetTemp.State = ADODB.ObjectStateEnum.adStateOpen Then mDsetTemp.Close()
+        D_FechaRecordset(mDsetTemp)
         mDsetTemp = Nothing
         Exit Function
 
@@ -375,7 +375,7 @@ ConfiguraErro:
 
     Private Sub Class_Terminate_VB6()
         On Error Resume Next
-        If Not mDset Is Nothing AndAlso mDset.State = ADODB.ObjectStateEnum.adStateOpen Then mDset.Close()
+        D_FechaRecordset(mDset)
         mDset = Nothing
         mCnx = Nothing
     End Sub

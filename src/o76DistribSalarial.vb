@@ -175,7 +175,7 @@ Friend Class o76DistribSalarial
 			Exit Sub
 		End If
 		
-		sFechaRSet(mDset)
+		D_FechaRecordset(mDset)
 		mDset = Nothing
 		mDset = New Recordset
 		
@@ -296,7 +296,7 @@ Salva_Err:
 		' year. The range runs from day 01 to the month's last day, both written as dd/mm/yyyy.
 		mCompetFinal = CStr(oLib.CR_fUltimoDiaMes(CShort(Val(mMes)), CShort(Val(mAno)))) & "/" & mMes & "/" & mAno
 		
-		sFechaRSet(mDset)
+		D_FechaRecordset(mDset)
 		mDset = Nothing
 		
 		msqlWhere = msqlWhere & " WHERE fihCodPessoa=pfuCodPessoa"
@@ -337,7 +337,7 @@ Salva_Err:
 			' The same "0" & trick makes a Null count read as 0.
 			mContador = 0 & RSet.Fields("c").Value
 		End If
-		sFechaRSet(RSet)
+		D_FechaRecordset(RSet)
 		
 		If mContador = 0 Then
 			Dim tmpLng2 As Short
@@ -371,7 +371,7 @@ Salva_Err:
 		sExclui()
 		
 		If mRetorno = 2 Then
-			sFechaRSet(RSet)
+			D_FechaRecordset(RSet)
 			Exit Sub
 		End If
 		
@@ -394,14 +394,14 @@ Salva_Err:
 				' failure inside that call sets Retorno to 2 and generation stops.
 				mValor = fSomaRubricasFF(RSet.Fields("fihCodPessoa").Value, pCompet)
 				If mRetorno = 2 Then
-					sFechaRSet(RSet)
+					D_FechaRecordset(RSet)
 					Exit Sub
 				End If
 			End If
 			
 			sSalva()
 			If mRetorno = 2 Then
-				sFechaRSet(RSet)
+				D_FechaRecordset(RSet)
 				Exit Sub
 			End If
 			
@@ -416,20 +416,20 @@ Salva_Err:
 			RaiseEvent Progresso(CShort(mPercent * mContador), mCancela)
 			If mCancela Then
 				mRetorno = 2
-				sFechaRSet(RSet)
+				D_FechaRecordset(RSet)
 				Exit Sub
 			End If
 			mContador = mContador + 1 'Contador de registros
 		Loop 
 		mRetorno = 0
-		sFechaRSet(RSet)
+		D_FechaRecordset(RSet)
 		Exit Sub
 		
 BuscaValores_Err: 
 		Dim tmpLng5 As Short
 		tmpLng5 = oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: BuscaValores", 0)
 		mRetorno = 2
-		sFechaRSet(RSet)
+		D_FechaRecordset(RSet)
 		Exit Sub
 		Resume
 		
@@ -491,7 +491,7 @@ BuscaValores_Err:
 		fSomaRubricasFF = mValor
 		
 Exit_Function: 
-		sFechaRSet(SSet)
+		D_FechaRecordset(SSet)
 		SSet = Nothing
 		Exit Function
 Err_Function: 
@@ -566,11 +566,6 @@ Exclui_Err:
 		mRetorno = 2
 		
 	End Sub
-	Private Sub sFechaRSet(ByRef pSet As Recordset)
-		If Not pSet Is Nothing Then
-			If pSet.State = ObjectStateEnum.adStateOpen Then pSet.Close()
-		End If
-	End Sub
 	Public Sub LeProximo()
 		
 		On Error Resume Next
@@ -600,7 +595,7 @@ Exclui_Err:
 		
 		' Only the recordset is released. The connection belongs to the caller and is not closed
 		' here.
-		sFechaRSet(mDset)
+		D_FechaRecordset(mDset)
 		mDset = Nothing
 		
 	End Sub

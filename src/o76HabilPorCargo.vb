@@ -106,7 +106,7 @@ Friend Class o76HabilPorCargo
         BuscaChave = mvarChaveExiste
         ' Only a lookup that ran arms Salva.
         mvarBuscaChave = True
-        If Not mDset Is Nothing AndAlso mDset.State = ADODB.ObjectStateEnum.adStateOpen Then mDset.Close()
+        D_FechaRecordset(mDset)
         mDset = Nothing
         Exit Function
 

@@ -134,7 +134,7 @@ Partial Friend Class o76QuadroLotacao
 ' loop stopped partway.
 L1:
         On Error Resume Next
-        If Not Rst Is Nothing AndAlso (Rst.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then Rst.Close()
+        D_FechaRecordset(Rst)
         Rst = Nothing
         Exit Sub
 L2:
@@ -445,7 +445,7 @@ L2:
 
 L1:
         On Error Resume Next
-        If Not Rst Is Nothing AndAlso (Rst.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then Rst.Close()
+        D_FechaRecordset(Rst)
         Rst = Nothing
         Exit Sub
 L2:

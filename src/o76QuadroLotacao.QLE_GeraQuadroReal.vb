@@ -246,12 +246,8 @@ Partial Friend Class o76QuadroLotacao
 		mRetorno = 0
 		
 TerminoFunc: 
-		If Not vRs Is Nothing Then
-			If vRs.State = ObjectStateEnum.adStateOpen Then vRs.Close()
-		End If
-		If Not vRsConta Is Nothing Then
-			If vRsConta.State = ObjectStateEnum.adStateOpen Then vRsConta.Close()
-		End If
+		D_FechaRecordset(vRs)
+		D_FechaRecordset(vRsConta)
 		vRs = Nothing
 		vRsConta = Nothing
 		Exit Sub

@@ -309,12 +309,8 @@ LoopPxFunc2:
 		mRetorno = 0
 		
 vbFinally: 
-		If Not r1 Is Nothing Then
-			If r1.State = ObjectStateEnum.adStateOpen Then r1.Close()
-		End If
-		If Not rCes Is Nothing Then
-			If rCes.State = ObjectStateEnum.adStateOpen Then rCes.Close()
-		End If
+		D_FechaRecordset(r1)
+		D_FechaRecordset(rCes)
 		r1 = Nothing
 		rCes = Nothing
 		Exit Sub

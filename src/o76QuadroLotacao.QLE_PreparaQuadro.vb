@@ -93,7 +93,7 @@ Partial Friend Class o76QuadroLotacao
 		With CR77Lib.oSQL
 			
 			If .CR_Traduz(pComando, False) Then
-				If rsExecSQLAux IsNot Nothing AndAlso rsExecSQLAux.State <> ADODB.ObjectStateEnum.adStateClosed Then rsExecSQLAux.Close()
+				D_FechaRecordset(rsExecSQLAux)
 				rsExecSQLAux = mCnx.Execute(.CR_SQLGerado, , 0)
 			Else
 				Call CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbNewLine & .CR_SQLGerado, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly + MsgBoxStyle.ApplicationModal, "Método: QLE_PreparaQuadro", 0)
@@ -129,7 +129,7 @@ QLE_PreparaQuadro_Begin0:
 		With CR77Lib.oSQL
 			
 			If .CR_Traduz(pComando, False) Then
-				If rsExecSQLAux IsNot Nothing AndAlso rsExecSQLAux.State <> ADODB.ObjectStateEnum.adStateClosed Then rsExecSQLAux.Close()
+				D_FechaRecordset(rsExecSQLAux)
 				rsExecSQLAux = mCnx.Execute(.CR_SQLGerado, , 0)
 			Else
 				Call CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbNewLine & .CR_SQLGerado, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly + MsgBoxStyle.ApplicationModal, "Método: QLE_PreparaQuadro", 0)
@@ -155,7 +155,7 @@ QLE_PreparaQuadro_Begin1:
 		With CR77Lib.oSQL
 			
 			If .CR_Traduz(pComando, False) Then
-				If rsExecSQLAux IsNot Nothing AndAlso rsExecSQLAux.State <> ADODB.ObjectStateEnum.adStateClosed Then rsExecSQLAux.Close()
+				D_FechaRecordset(rsExecSQLAux)
 				rsExecSQLAux = mCnx.Execute(.CR_SQLGerado, , 0)
 			Else
 				Call CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbNewLine & .CR_SQLGerado, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly + MsgBoxStyle.ApplicationModal, "Método: QLE_PreparaQuadro", 0)
@@ -181,7 +181,7 @@ QLE_PreparaQuadro_Begin1:
 		With CR77Lib.oSQL
 			
 			If .CR_Traduz(pComando, False) Then
-				If rsExecSQLAux IsNot Nothing AndAlso rsExecSQLAux.State <> ADODB.ObjectStateEnum.adStateClosed Then rsExecSQLAux.Close()
+				D_FechaRecordset(rsExecSQLAux)
 				rsExecSQLAux = mCnx.Execute(.CR_SQLGerado, , 0)
 			Else
 				Call CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbNewLine & .CR_SQLGerado, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly + MsgBoxStyle.ApplicationModal, "Método: QLE_PreparaQuadro", 0)
@@ -201,17 +201,17 @@ QLE_PreparaQuadro_Begin1:
 		
 QLE_PreparaQuadro_Exit: 
 		
-		If rsExecSQLAux IsNot Nothing AndAlso rsExecSQLAux.State <> ADODB.ObjectStateEnum.adStateClosed Then rsExecSQLAux.Close()
+		D_FechaRecordset(rsExecSQLAux)
 		rsExecSQLAux = Nothing
-		If rsExecSQLAux1 IsNot Nothing AndAlso rsExecSQLAux1.State <> ADODB.ObjectStateEnum.adStateClosed Then rsExecSQLAux1.Close()
+		D_FechaRecordset(rsExecSQLAux1)
 		rsExecSQLAux1 = Nothing
 		Exit Sub
 		
 QLE_PreparaQuadro_Error: 
 		
 		Call CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly + MsgBoxStyle.ApplicationModal, "Método: QLE_PreparaQuadro", 0)
-		If rsExecSQLAux IsNot Nothing AndAlso rsExecSQLAux.State <> ADODB.ObjectStateEnum.adStateClosed Then rsExecSQLAux.Close()
-		If rsExecSQLAux1 IsNot Nothing AndAlso rsExecSQLAux1.State <> ADODB.ObjectStateEnum.adStateClosed Then rsExecSQLAux1.Close()
+		D_FechaRecordset(rsExecSQLAux)
+		D_FechaRecordset(rsExecSQLAux1)
 		mRetorno = 2
 		Exit Sub
 		Resume 
@@ -237,7 +237,7 @@ QLE_PreparaQuadro_Continue2:
 			If .CR_Traduz(pComando, False) Then
 				' The lookup uses a separate recordset so the loop cursor in rsExecSQLAux keeps
 				' its position.
-				If rsExecSQLAux1 IsNot Nothing AndAlso rsExecSQLAux1.State <> ADODB.ObjectStateEnum.adStateClosed Then rsExecSQLAux1.Close()
+				D_FechaRecordset(rsExecSQLAux1)
 				rsExecSQLAux1 = mCnx.Execute(.CR_SQLGerado, , 0)
 			Else
 				Call CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbNewLine & .CR_SQLGerado, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly + MsgBoxStyle.ApplicationModal, "Método: QLE_PreparaQuadro", 0)

@@ -82,7 +82,7 @@ Partial Friend Class o76QuadroLotacao
 
     With CR77Lib.oSQL
       If .CR_Traduz(lSQL) Then
-        If Not fdoRS Is Nothing AndAlso fdoRS.State = ADODB.ObjectStateEnum.adStateOpen Then fdoRS.Close()
+        D_FechaRecordset(fdoRS)
         fdoRS = mCnx.Execute(.CR_SQLGerado, , 0)
       Else
         Call CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCr & vbLf & .CR_SQLGerado, 16, "Método: QLE_BuscaComposicaoEncargos", 0)
@@ -106,7 +106,7 @@ Partial Friend Class o76QuadroLotacao
 
     With CR77Lib.oSQL
       If .CR_Traduz(lSQL) Then
-        If Not fdoRS Is Nothing AndAlso fdoRS.State = ADODB.ObjectStateEnum.adStateOpen Then fdoRS.Close()
+        D_FechaRecordset(fdoRS)
         fdoRS = mCnx.Execute(.CR_SQLGerado, , 0)
       Else
         Call CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCr & vbLf & .CR_SQLGerado, 16, "Método: QLE_BuscaComposicaoEncargos", 0)
@@ -129,7 +129,7 @@ Partial Friend Class o76QuadroLotacao
 ' The result and pEncargoValor are assigned only after all three queries succeed. Any earlier exit
 ' therefore leaves both at 0.
 Libera:
-    If Not fdoRS Is Nothing AndAlso fdoRS.State = ADODB.ObjectStateEnum.adStateOpen Then fdoRS.Close()
+    D_FechaRecordset(fdoRS)
     fdoRS = Nothing
 
     Exit Function
@@ -183,7 +183,7 @@ Trata_Erro:
     End If
 
 Libera:
-    If Not fdoRS Is Nothing AndAlso fdoRS.State = ADODB.ObjectStateEnum.adStateOpen Then fdoRS.Close()
+    D_FechaRecordset(fdoRS)
     fdoRS = Nothing
     Exit Function
 
@@ -287,7 +287,7 @@ TrataErro:
 
     With CR77Lib.oSQL
       If .CR_Traduz(lSQL) Then
-        If Not fdoRS Is Nothing AndAlso fdoRS.State = ADODB.ObjectStateEnum.adStateOpen Then fdoRS.Close()
+        D_FechaRecordset(fdoRS)
         fdoRS = mCnx.Execute(.CR_SQLGerado, , 0)
       Else
         Call CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCr & vbLf & .CR_SQLGerado, 16, "Método: QLP_RecalculaOrcamento", 0)
@@ -416,7 +416,7 @@ TrataErro:
     mRetorno = 0
 
 Libera:
-    If Not fdoRS Is Nothing AndAlso fdoRS.State = ADODB.ObjectStateEnum.adStateOpen Then fdoRS.Close()
+    D_FechaRecordset(fdoRS)
     fdoRS = Nothing
     Exit Sub
 

@@ -393,7 +393,7 @@ QLC_MontaSet_err:
 		fQLPCopiaQuadroAnterior = True
 fQLPCopiaQuadroAnterior_sai:
 		'Libera dataSet
-		If Not mDsetPlanejado Is Nothing AndAlso mDsetPlanejado.State = ObjectStateEnum.adStateOpen Then mDsetPlanejado.Close()
+		D_FechaRecordset(mDsetPlanejado)
 		mDsetPlanejado = Nothing
 		Exit Function
 fQLPCopiaQuadroAnterior_err:
@@ -530,7 +530,7 @@ fQLPCopiaQuadroAnterior_err:
 		'ENCARGOS EM VALOR
 		pEncargoValor = mValEncargoEmp + mValEncargoLot + mValEncargoFil
 fQLEBuscaComposicaoEncargos_sai:
-		If Not mDsetAux Is Nothing AndAlso mDsetAux.State = ObjectStateEnum.adStateOpen Then mDsetAux.Close()
+		D_FechaRecordset(mDsetAux)
 		mDsetAux = Nothing
 		Exit Function
 fQLEBuscaComposicaoEncargos_err:

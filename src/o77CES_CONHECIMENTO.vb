@@ -103,7 +103,7 @@ Friend Class o77CES_CONHECIMENTO
             Exit Sub
         End If
 
-        If Not mDset Is Nothing AndAlso mDset.State = ADODB.ObjectStateEnum.adStateOpen Then mDset.Close()
+        D_FechaRecordset(mDset)
         mDset = Nothing
         mSql = "SELECT TipoConhecimento, TextoSequencia FROM CES_CONHECIMENTO"
         mSql = mSql & " WHERE CodEmpresa = ?"
@@ -192,7 +192,7 @@ ConfiguraErro:
         If Not mDsetSeq.EOF Then
             If Not IsDBNull(mDsetSeq.Fields("UltSeq").Value) Then lSeq = CInt(mDsetSeq.Fields("UltSeq").Value)
         End If
-        If Not mDsetSeq Is Nothing AndAlso mDsetSeq.State = ADODB.ObjectStateEnum.adStateOpen Then mDsetSeq.Close()
+        D_FechaRecordset(mDsetSeq)
         mDsetSeq = Nothing
 
         mSql = "INSERT INTO CES_CONHECIMENTO (CodEmpresa, CodCargo, TipoConhecimento, NroSequencia, TextoSequencia)"
@@ -234,7 +234,7 @@ ConfiguraErro:
 
     Private Sub Class_Terminate_VB6()
         On Error Resume Next
-        If Not mDset Is Nothing AndAlso mDset.State = ADODB.ObjectStateEnum.adStateOpen Then mDset.Close()
+        D_FechaRecordset(mDset)
         mDset = Nothing
         mCnx = Nothing
     End Sub

@@ -158,7 +158,7 @@ Friend Class o77CesQlEncargos
 			Exit Sub
 		End If
 		
-		If Not mDset Is Nothing AndAlso mDset.State <> ADODB.ObjectStateEnum.adStateClosed Then mDset.Close()
+		D_FechaRecordset(mDset)
 		mDset = Nothing
 		mDset = New ADODB.Recordset
 		
@@ -243,7 +243,7 @@ ErrorHandler:
 		mBuscaChave = True
 		
 Saida: 
-		If Not mDSetBusca Is Nothing AndAlso mDSetBusca.State <> ADODB.ObjectStateEnum.adStateClosed Then mDSetBusca.Close()
+		D_FechaRecordset(mDSetBusca)
 		mDSetBusca = Nothing
 		Exit Function
 		
@@ -455,7 +455,7 @@ ErrorHandler:
 	Private Sub Class_Terminate_VB6()
 		On Error Resume Next
 		
-		If Not mDset Is Nothing AndAlso mDset.State <> ADODB.ObjectStateEnum.adStateClosed Then mDset.Close()
+		D_FechaRecordset(mDset)
 		mDset = Nothing
 		mCnx = Nothing
 		

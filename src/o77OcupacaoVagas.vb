@@ -169,9 +169,7 @@ Friend Class o77OcupacaoVagas
 			Exit Sub
 		End If 
 		
-		If Not mDset Is Nothing Then
-			If (mDset.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then mDset.Close()
-		End If
+		D_FechaRecordset(mDset)
 		mDset = Nothing
         mDset = New ADODB.Recordset
 		
@@ -276,7 +274,7 @@ Trata_Erro_MontaSet:
         mBuscaChave = True
 
 Fim:
-        If Not Ds Is Nothing Then Ds.Close()
+        D_FechaRecordset(Ds)
         Ds = Nothing
 
         Exit Function
@@ -336,7 +334,7 @@ Trata_Erro:
         End If
 
 Fim:
-        If Not Ds Is Nothing Then Ds.Close()
+        D_FechaRecordset(Ds)
         Ds = Nothing
 
         Exit Function
@@ -586,9 +584,7 @@ Trata_Erro:
     Private Sub Class_Terminate_VB6()
         On Error Resume Next
         
-        If Not mDset Is Nothing Then
-            If (mDset.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then mDset.Close()
-        End If
+        D_FechaRecordset(mDset)
         mDset = Nothing
 
         mCnx = Nothing

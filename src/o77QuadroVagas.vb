@@ -397,7 +397,7 @@ Friend Class o77QuadroVagas
             Exit Sub
         End If
 
-        If Not mDset Is Nothing AndAlso mDset.State = ADODB.ObjectStateEnum.adStateOpen Then mDset.Close()
+        D_FechaRecordset(mDset)
         mDset = Nothing
         mDset = New Recordset
 
@@ -479,7 +479,7 @@ Err_MontaSet:
             mRetorno = 2
             Exit Sub
         End If
-        If Not mDset Is Nothing AndAlso mDset.State = ADODB.ObjectStateEnum.adStateOpen Then mDset.Close()
+        D_FechaRecordset(mDset)
         mDset = Nothing
         mDset = New Recordset
         strSQL = "SELECT mteCodEmpresa, pfuCodPessoa,pfuCodLotacao,pffCodCargo,mteNroFilial,pesTipoPessoa"
@@ -541,7 +541,7 @@ Err_MontaSet:
             Exit Sub
         End If
 
-        If Not mDset Is Nothing AndAlso mDset.State = ADODB.ObjectStateEnum.adStateOpen Then mDset.Close()
+        D_FechaRecordset(mDset)
         mDset = Nothing
         mDset = New Recordset
 
@@ -580,7 +580,7 @@ Err_MontaSet:
         Exit Sub
 
 Exit_MontaSet:
-        If Not mDset Is Nothing AndAlso mDset.State = ADODB.ObjectStateEnum.adStateOpen Then mDset.Close()
+        D_FechaRecordset(mDset)
         mDset = Nothing
         Exit Sub
 
@@ -639,7 +639,7 @@ Err_MontaSet:
         mBuscaChave = True
 
 Exit_BuscaChave:
-        If Not vObjRst Is Nothing AndAlso vObjRst.State = ADODB.ObjectStateEnum.adStateOpen Then vObjRst.Close()
+        D_FechaRecordset(vObjRst)
         vObjRst = Nothing
         Exit Function
 
@@ -1230,7 +1230,7 @@ Err_ExcluiGeral:
         End If
 
 Exit_CalcNroRegs:
-        If Not vObjRst Is Nothing AndAlso vObjRst.State = ADODB.ObjectStateEnum.adStateOpen Then vObjRst.Close()
+        D_FechaRecordset(vObjRst)
         vObjRst = Nothing
         Exit Function
 
@@ -1286,7 +1286,7 @@ Exit_LeProximo:
 
 	Private Sub Class_Terminate_VB6()
 		On Error Resume Next
-		If Not mDset Is Nothing AndAlso mDset.State = ADODB.ObjectStateEnum.adStateOpen Then mDset.Close()
+		D_FechaRecordset(mDset)
 		mDset = Nothing
 		mCnx = Nothing
 	End Sub
