@@ -14,15 +14,6 @@ Public Class TelasEncargosTests
 
     ' ---- helpers ----
 
-    ''' <summary>In the open pick list, chooses the row whose first column is codigo and presses OK.</summary>
-    Private Shared Sub EscolheNaLista(codigo As String)
-        QuandoAbrir("JanelaLista", Sub(j)
-                                       Dim lv As ListView = Achar(Of ListView)(j).First()
-                                       lv.Items.Cast(Of ListViewItem)().First(Function(it) it.Text = codigo).Selected = True
-                                       Achar(Of Button)(j).First(Function(b) b.Text = "OK").PerformClick()
-                                   End Sub)
-    End Sub
-
     Private Shared Function Linha(grade As VBLibrary.VB6MSFlexGrid, r As Integer, ParamArray cols() As Integer) As String
         Return String.Join("|", cols.Select(Function(c) grade.TextMatrix(r, c)))
     End Function

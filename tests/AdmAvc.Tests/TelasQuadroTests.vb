@@ -105,11 +105,7 @@ Public Class TelasQuadroTests
             Assert.Equal("0,5000", f.lblPercentual.Caption)
 
             ' The cargo from its pick list; value and quantity typed, Enter computes the budget.
-            QuandoAbrir("JanelaLista", Sub(j)
-                                           Dim lv As ListView = Achar(Of ListView)(j).First()
-                                           lv.Items.Cast(Of ListViewItem)().First(Function(it) it.Text = "C1").Selected = True
-                                           Achar(Of Button)(j).First(Function(b) b.Text = "OK").PerformClick()
-                                       End Sub)
+            EscolheNaLista("C1")
             f.cmdPList(0).Value = True
             Assert.Equal("C1", f.txCodCargo.Text)
             Assert.Equal("Vendedor", f.lblCargo.Caption)
@@ -148,11 +144,7 @@ Public Class TelasQuadroTests
             f.CRLOT1.CR_SetLotacao("L1")
             f.CRTPES1.CR_SetTipoPessoa("T3P")
             f.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBInclui)
-            QuandoAbrir("JanelaLista", Sub(j)
-                                           Dim lv As ListView = Achar(Of ListView)(j).First()
-                                           lv.Items.Cast(Of ListViewItem)().First(Function(it) it.Text = "C1").Selected = True
-                                           Achar(Of Button)(j).First(Function(b) b.Text = "OK").PerformClick()
-                                       End Sub)
+            EscolheNaLista("C1")
             f.cmdPList(0).Value = True
             f.txValorCargo.Text = "1000"
             f.txQuantidade.Text = "3"

@@ -69,6 +69,15 @@ Friend Module TestSession
         t.Start()
     End Sub
 
+    ''' <summary>In the open pick list, chooses the row whose first column is codigo and presses OK.</summary>
+    Public Sub EscolheNaLista(codigo As String)
+        QuandoAbrir("JanelaLista", Sub(j)
+                                       Dim lv As ListView = Achar(Of ListView)(j).First()
+                                       lv.Items.Cast(Of ListViewItem)().First(Function(it) it.Text = codigo).Selected = True
+                                       Achar(Of Button)(j).First(Function(b) b.Text = "OK").PerformClick()
+                                   End Sub)
+    End Sub
+
     ''' <summary>The controls of type T inside pai, at any depth.</summary>
     Public Function Achar(Of T As Control)(pai As Control) As List(Of T)
         Dim lista As New List(Of T)
