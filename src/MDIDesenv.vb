@@ -517,7 +517,7 @@ TrataErro:
 		'* Verificação de inatividade do usuário no Módulo
 		'***************************************************
 		
-		Dim iTempInativo As Short
+		Dim iTempInativo As Integer
 		Dim oLoginPerfil As CRLgnMgr80.CRPerfil
 		Dim LastInput As LASTINPUTINFO
 		Dim frmAux As VBLibrary.VB6Form

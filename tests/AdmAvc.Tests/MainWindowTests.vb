@@ -547,7 +547,8 @@ Public Class MainWindowTests
                                      SemEntradaHa(0)
                                      Clica(f, "OK")
                                  End Sub)
-                     SemEntradaHa(120)
+                     ' Ten hours without input: more idle seconds than a Short holds.
+                     SemEntradaHa(36000)
                      Espera(Function() mdi.stBar.Panels(3).Text = "BLOQUEADO" OrElse noBloqueio <> "")
                      Espera(Function() noBloqueio <> "" AndAlso mdi.stBar.Panels(3).Text = "ATIVO")
                      depois = mdi.stBar.Panels(3).Text & "|" & mdi.mnuCadastros.Enabled & "|" & mdi.mnuArqOpc(6).Enabled & "|" &
