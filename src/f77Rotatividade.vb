@@ -463,6 +463,8 @@ L3_Err:
         End With
 
         lfLoading = True
+        ' The keys of an earlier search are dropped with its rows.
+        ReDim vChave(0)
         cmdGrafico.Enabled = False
 
         CRTBAR1.CR_SetBarra("0000002")

@@ -342,6 +342,14 @@ Public Class TelasQuadroTests
             ' The formula changed after a search rebuilds the grid, M=(A+D)/2: 2.5*100/20.5, 0.5*100/10.5.
             f.chkAdm.Value = 1
             Assert.Equal({"     L1-Vendas|12,19", "     L2-Compras|4,76"}, Linhas(f.grRot).Skip(1).Take(2).ToArray())
+            ' A month without movement leaves no row to click: L1's old row shows nothing.
+            f.cmdSai.Value = True
+            f.txeCompet.Text = "2024/05"
+            f.cmdBusca.Value = True
+            f.grRot.Col = 1
+            ClicaLinha(f.grRot, 2)
+            Assert.False(f.frDetalhe.Visible)
+            Assert.Empty(TestSession.Mensagens)
         Finally
             VBLibrary.VB6Methods.Unload6(f)
         End Try
