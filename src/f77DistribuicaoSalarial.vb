@@ -423,7 +423,7 @@ L3:     oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Operação", 0)
         MousePointer = 11
         Call sLimpaTela()
 
-        ' moda is not reset here. It only changes when a row's frequency beats FreqModa.
+        moda = 0
         FreqModa = 0
         VlrAcum = 0
         FreqTotal = 0
