@@ -27,6 +27,7 @@ Friend Class o76DistribSalarial
 	Private mCodLotacao As String
 	Private mCodCargo As String
 	Private mQHAjuste As Double
+	Private mModo As Short
 	Private mCodGrupoRem As Short
 	Private mCodSubGrupoRem As Short
 	Private mCodFolha As String
@@ -178,6 +179,7 @@ Friend Class o76DistribSalarial
 		D_FechaRecordset(mDset)
 		mDset = Nothing
 		mDset = New Recordset
+		mModo = pModo
 		
 		' Mode 0 returns every stored value with its Ordem. Any other mode returns one row per
 		' distinct value with its count in F. Both are sorted by value.
@@ -581,9 +583,8 @@ Exclui_Err:
 			Exit Sub
 		End If
 		
-		' Always reads in grouped mode, so it expects a set opened by MontaSet with a mode other
-		' than 0.
-		sMoveDados(1)
+		' Reads in the mode the set was opened with by MontaSet.
+		sMoveDados(mModo)
 	End Sub
 	
 	Private Sub Class_Initialize_VB6()
