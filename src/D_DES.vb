@@ -517,8 +517,8 @@ Finaliza:
         Exit Sub
 
 TrataErro:
-        ' Runtime errors end the sub without any message to the user.
-        Resume Finaliza
+        ' A runtime error is passed on to the caller, whose handler reports it.
+        Err.Raise(Err.Number, Err.Source, Err.Description)
     End Sub
     ''' <summary>
     ''' pModo selects the mode: 0 and 6 use CR_fTrunca, 1 truncates toward zero, 2 rounds half up, 4
